@@ -134,9 +134,7 @@ Public Class frmImpostazioni
     'Carica le impostazioni. Le informazioni sono salvate sul file Impostazioni.irt
     Private Sub CaricaImpostazioni()
         Try
-            ' SpVoice is created from its COM class id.
-            Dim CLSID_SpVoice = New Guid("96749377-3391-11D2-9EE3-00C04F797396")
-            Dim voice As SpVoice = CType(Activator.CreateInstance(Type.GetTypeFromCLSID(CLSID_SpVoice)), SpVoice)
+            Dim voice As New SpVoice
             Dim voices As ISpeechObjectTokens = voice.GetVoices("", "")
 
             'Add each voice to the combobox list

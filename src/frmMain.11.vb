@@ -111,16 +111,15 @@ Partial Public Class frmMain
                 ' throw.
                 Chiavi = Split(Riga, "|")
 
-                ' Field 0 must match today's date exactly as Now.Date.ToString prints it in the
-                ' current culture, without the time part. Hour and minute must be two digits, such
-                ' as "07" and "05". This check wraps both the one-off branch and the weekday
-                ' branch.
-                If Now.Date.ToString = Chiavi(0) & " 00:00:00" And
-                Format(Now.Hour, "00") = Chiavi(1) And
+                ' Hour and minute must be two digits, such as "07" and "05". This check wraps
+                ' both the one-off branch and the weekday branch.
+                If Format(Now.Hour, "00") = Chiavi(1) And
                 Format(Now.Minute, "00") = Chiavi(2) Then
 
-                    ' A row with all seven weekday flags False is a one-off alarm.
-                    If Not CBool(Chiavi(4)) And Not CBool(Chiavi(5)) And Not CBool(Chiavi(6)) And Not CBool(Chiavi(7)) And Not CBool(Chiavi(8)) And Not CBool(Chiavi(9)) And Not CBool(Chiavi(10)) Then
+                    ' A row with all seven weekday flags False is a one-off alarm: field 0 must
+                    ' match today's date exactly as Now.Date.ToString prints it in the current
+                    ' culture, without the time part.
+                    If Now.Date.ToString = Chiavi(0) & " 00:00:00" And Not CBool(Chiavi(4)) And Not CBool(Chiavi(5)) And Not CBool(Chiavi(6)) And Not CBool(Chiavi(7)) And Not CBool(Chiavi(8)) And Not CBool(Chiavi(9)) And Not CBool(Chiavi(10)) Then
 
                         ' The key made from all 13 fields stops the same row firing again on later
                         ' ticks within the same minute.

@@ -263,32 +263,35 @@ NuovoSukhino6:
                         Print(2, "</smil>")
                         FileClose(2)
                     Else
-                        ' Only Shanti rows are counted here, and indexes are not offset by a
-                        ' Bhavantu count.
+                        ' As in the configured branch, the Shanti rows follow the Bhavantu rows,
+                        ' so their indexes are offset by the Bhavantu count.
                         Call frmWebRadio.CaricaKiirtan("Tutte")
                         For nJay = 0 To frmWebRadio.grdWebRadio.Rows.Count - 1
                             If frmWebRadio.grdWebRadio.Rows(nJay).Cells(1).Value = "Shanti Kiirtan" Then nAum += 1
+                        Next
+                        For nJay = 0 To frmWebRadio.grdWebRadio.Rows.Count - 1
+                            If frmWebRadio.grdWebRadio.Rows(nJay).Cells(1).Value = "Bhavantu Kiirtan" Then nSukhino += 1
                         Next
 NuovoAum0:
                         Randomize()
                         ' Index from 0 to nAum - 1, as in the configured branch.
                         Dim nTemp As Integer = CInt(Int((nAum * Rnd()) + 1)) - 1
                         For nJay = 0 To nTemp
-                            If frmWebRadio.grdWebRadio.Rows(nJay).Cells(1).Value = "Shanti Kiirtan" Then sPathBf(0) = frmWebRadio.grdWebRadio.Rows(nJay).Cells(0).Value
+                            If frmWebRadio.grdWebRadio.Rows(nJay + nSukhino).Cells(1).Value = "Shanti Kiirtan" Then sPathBf(0) = frmWebRadio.grdWebRadio.Rows(nJay + nSukhino).Cells(0).Value
                         Next
                         If sPathBf(0) = "" Then GoTo NuovoAum0
 NuovoAum10:
                         Randomize()
                         Dim nTemp1 As Integer = CInt(Int((nAum * Rnd()) + 1)) - 1
                         For nJay = 0 To nTemp1
-                            If frmWebRadio.grdWebRadio.Rows(nJay).Cells(1).Value = "Shanti Kiirtan" Then sPathBf(1) = frmWebRadio.grdWebRadio.Rows(nJay).Cells(0).Value
+                            If frmWebRadio.grdWebRadio.Rows(nJay + nSukhino).Cells(1).Value = "Shanti Kiirtan" Then sPathBf(1) = frmWebRadio.grdWebRadio.Rows(nJay + nSukhino).Cells(0).Value
                         Next
                         If sPathBf(0) = sPathBf(1) Or sPathBf(1) = "" Then GoTo NuovoAum10
 NuovoAum20:
                         Randomize()
                         Dim nTemp2 As Integer = CInt(Int((nAum * Rnd()) + 1)) - 1
                         For nJay = 0 To nTemp2
-                            If frmWebRadio.grdWebRadio.Rows(nJay).Cells(1).Value = "Shanti Kiirtan" Then sPathBf(2) = frmWebRadio.grdWebRadio.Rows(nJay).Cells(0).Value
+                            If frmWebRadio.grdWebRadio.Rows(nJay + nSukhino).Cells(1).Value = "Shanti Kiirtan" Then sPathBf(2) = frmWebRadio.grdWebRadio.Rows(nJay + nSukhino).Cells(0).Value
                         Next
                         ' The three picks must be distinct, so at least three Shanti names must be
                         ' found within the scanned rows.

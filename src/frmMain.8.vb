@@ -200,11 +200,8 @@ Partial Public Class frmMain
                 End If
             End If
 
-            ' The COM object is created from its CLSID and held as SpVoice. If creation fails, the
-            ' Catch logs it and nothing is shown.
-            Dim lcSrc As New Guid("96749377-3391-11D2-9EE3-00C04F797396")
-            Dim lcVoice As SpeechLib.SpVoice
-            lcVoice = Activator.CreateInstance(Type.GetTypeFromCLSID(lcSrc))
+            ' If creating the voice fails, the Catch logs it and nothing is shown.
+            Dim lcVoice As New SpeechLib.SpVoice
             ' miIndexSpeech must index an installed voice.
             lcVoice.Voice = lcVoice.GetVoices("", "").Item(miIndexSpeech)
 

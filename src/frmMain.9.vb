@@ -193,7 +193,7 @@ Partial Public Class frmMain
 
                     For lnCont As Integer = 0 To UBound(lasPreferiti)
 
-                        If lasPreferiti(lnCont) = Replace(msWebRadio, "&&", "&") Then lbFind = True
+                        If Split(lasPreferiti(lnCont), "§")(0) = Replace(msWebRadio, "&&", "&") Then lbFind = True
 
                     Next
 

@@ -316,7 +316,7 @@ Public Class frmWebRadio
                 ' An empty file gives one empty element, which matches no station name.
                 Dim IndVet() As String = Split(psRiga, "|")
                 For i As Integer = 0 To UBound(IndVet)
-                    If IndVet(i) = psWebRadio Then
+                    If Split(IndVet(i), "§")(0) = psWebRadio Then
                         WebRadioInPreferite = True
                         Exit For
                     End If
@@ -824,7 +824,7 @@ Public Class frmWebRadio
                 FileClose(1)
                 Dim IndVet() As String = Split(psRiga, "|")
                 For i As Integer = 0 To UBound(IndVet)
-                    If IndVet(i) = psKiirtan Then
+                    If Split(IndVet(i), "§")(0) = psKiirtan Then
                         KiirtanInPreferite = True
                         Exit For
                     End If

@@ -1,0 +1,6 @@
+''' <summary>
+''' Plain background that tmrSveglia_Tick shows maximized on every screen behind frmAlarm.
+''' </summary>
+Public Class frmAlarmSfondo
+
+End Class
