@@ -34,7 +34,7 @@ Public Class frmAlarm
     Private Sub frmAlarm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
             My.Computer.Audio.Stop()
-            frmAlarmSfondo.Close()
+            frmAlarmSfondo.Dispose()
             Me.Dispose()
         Catch ex As Exception
             ScriviFileLog("frmAlarm_FormClosed", Err.Number, Err.Description)

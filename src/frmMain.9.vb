@@ -177,6 +177,9 @@ Partial Public Class frmMain
 
                     Dim lbFind As Boolean
 
+                    'Un file vuoto non deve lasciare in lsTemp le impostazioni lette prima
+                    lsTemp = ""
+
                     FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Input, , )
 
                     Do Until EOF(1) = True

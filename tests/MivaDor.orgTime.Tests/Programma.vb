@@ -9,7 +9,7 @@ Imports System.Runtime.ExceptionServices
 ''' </summary>
 Friend Module Programma
 
-    Private ReadOnly masFileProgramma() As String = {"Impostazioni.irt", "Setup.irt", "Preferite.irt", "Sveglia.irt", "Avvisi.irt", "bhava_devatati.irt", "bhava_devatati.wpl", "Log.txt"}
+    Private ReadOnly masFileProgramma() As String = {"Impostazioni.irt", "Setup.irt", "Preferite.irt", "Sveglia.irt", "Avvisi.irt", "bhava_devatati.irt", "bhava_devatati.wpl", "Log.txt", "Sveglia.wav"}
 
     Friend Function Percorso(ByVal psNome As String) As String
         Return IO.Path.Combine(Application.StartupPath, psNome)
@@ -35,9 +35,11 @@ Friend Module Programma
                                                  End Try
                                              End Sub)
         loThread.SetApartmentState(Threading.ApartmentState.STA)
+        loThread.IsBackground = True
         loThread.Start()
-        loThread.Join()
+        Dim lbFinito As Boolean = loThread.Join(60000)
         Console.SetOut(loConsole)
+        If Not lbFinito Then Throw New TimeoutException("The test did not end within a minute.")
         PulisciCartella()
         If loErrore IsNot Nothing Then loErrore.Throw()
         Return loUscita.ToString
@@ -52,6 +54,29 @@ Friend Module Programma
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop While Now < loFine
+    End Sub
+
+    ''' <summary>
+    ''' Raises poTimer's Tick, as its interval running out does.
+    ''' </summary>
+    Friend Sub Scatta(ByVal poTimer As Timer)
+        GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(poTimer, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Runs poAzione on the first open form of type T once it shows, while a modal dialog keeps
+    ''' the thread in its own loop.
+    ''' </summary>
+    Friend Sub QuandoAperto(Of T As Form)(ByVal poAzione As Action(Of T))
+        Dim loTimer As New Timer With {.Interval = 50}
+        AddHandler loTimer.Tick, Sub()
+                                     Dim loForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                     If loForm IsNot Nothing AndAlso loForm.Visible Then
+                                         loTimer.Dispose()
+                                         poAzione(loForm)
+                                     End If
+                                 End Sub
+        loTimer.Start()
     End Sub
 
     Friend Function LeggiLog() As String

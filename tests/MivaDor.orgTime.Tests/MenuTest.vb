@@ -1,0 +1,86 @@
+''' <summary>
+''' The tray menu's items, clicked as a user would.
+''' </summary>
+Public Class MenuTest
+
+    <Fact>
+    Public Sub InformazioniSiApreComeDialogo()
+        Esegui(Sub()
+                   frmMain.Show()
+                   Dim lbModale As Boolean
+                   QuandoAperto(Of frmInformazioni)(Sub(f)
+                                                        lbModale = f.Modal
+                                                        f.Close()
+                                                    End Sub)
+                   frmMain.mnuInformazioni.PerformClick()
+                   Assert.True(lbModale)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Prossimo digiuno says how far the next fast is (today, on the test date) and shows its moon.
+    ''' </summary>
+    <Fact>
+    Public Sub ProssimoDigiunoLoDice()
+        Dim lsUscita As String = Esegui(Sub()
+                                            frmMain.Show()
+                                            frmMain.mnuProssimoDigiuno.PerformClick()
+                                            Assert.Same(frmMain.pctEkadashi1.Image, frmMain.pctFaseLunare.Image)
+                                        End Sub)
+        Assert.Contains("Voce: Oggi è, ecadasci, e si consiglia di digiunare", lsUscita)
+    End Sub
+
+    ''' <summary>
+    ''' Pausa stops the hourly announcements and Avvia starts them again; Setup.irt keeps the
+    ''' choice for the next start.
+    ''' </summary>
+    <Fact>
+    Public Sub PausaEAvviaValgonoAncheAlRiavvio()
+        Esegui(Sub()
+                   frmMain.Show()
+                   frmMain.mnuFerma.PerformClick()
+                   Assert.False(frmMain.tmrAllarme.Enabled)
+                   Assert.True(frmMain.mnuAvvia.Available)
+                   Assert.False(frmMain.mnuFerma.Available)
+
+                   frmMain.Dispose()
+                   frmMain.Show()
+                   Assert.False(frmMain.tmrAllarme.Enabled)
+                   Assert.True(frmMain.mnuAvvia.Available)
+
+                   frmMain.mnuAvvia.PerformClick()
+                   Assert.True(frmMain.tmrAllarme.Enabled)
+                   frmMain.Dispose()
+                   frmMain.Show()
+                   Assert.True(frmMain.tmrAllarme.Enabled)
+                   Assert.True(frmMain.mnuFerma.Available)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Esci stops the player and closes frmMain, which says goodbye.
+    ''' </summary>
+    <Fact>
+    Public Sub EsciFermaIlPlayerEChiude()
+        Dim lsUscita As String = Esegui(Sub()
+                                            Dim loMain As frmMain = frmMain
+                                            loMain.Show()
+                                            frmPlayer.wmpPlayer.URL = "http://radio.example/flusso"
+                                            loMain.mnuEsci.PerformClick()
+                                            Assert.True(loMain.IsDisposed)
+                                            Assert.Equal(WMPLib.WMPPlayState.wmppsStopped, frmPlayer.wmpPlayer.playState)
+                                        End Sub)
+        Assert.EndsWith("Player: stop" & Environment.NewLine & "Voce: Nàmaskár, " & Environment.NewLine, lsUscita)
+    End Sub
+
+    <Fact>
+    Public Sub IlClicSinistroSullIconaApreIlMenu()
+        Esegui(Sub()
+                   frmMain.Show()
+                   Dim loClic As Reflection.MethodInfo = GetType(NotifyIcon).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                   loClic.Invoke(frmMain.ntfTrayIcon, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                   Assert.True(frmMain.mnuPlayKiirtan.Visible)
+               End Sub)
+    End Sub
+
+End Class

@@ -1,0 +1,78 @@
+''' <summary>
+''' Web radio and kiirtan from the tray menu.
+''' </summary>
+Public Class WebRadioTest
+
+    ''' <summary>
+    ''' Play sets the player's URL to the station's stream and Stop clears it; the tray menu follows
+    ''' the player.
+    ''' </summary>
+    <Fact>
+    Public Sub PlayEStopImpostanoEPulisconoLUrl()
+        Esegui(Sub()
+                   frmMain.Show()
+                   frmMain.mnuPlay.PerformClick()
+                   Assert.Equal("http://relay.myradio.ua/new-age128.mp3", frmPlayer.wmpPlayer.URL)
+                   Assert.True(frmPlayer.tmrState.Enabled)
+                   Scatta(frmMain.tmrPlayWebRadio)
+                   Assert.True(frmMain.mnuStopWebRadio.Available)
+                   Assert.False(frmMain.mnuPlayWebRadio.Available)
+
+                   frmMain.mnuStop.PerformClick()
+                   Assert.Equal("", frmPlayer.wmpPlayer.URL)
+                   Assert.False(frmMain.tmrPlayWebRadio.Enabled)
+                   Assert.True(frmMain.mnuPlayWebRadio.Available)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A station added from the tray is offered for removal at the next load and is the one
+    ''' station of the picker's "Preferite" filter; removing it undoes both.
+    ''' </summary>
+    <Fact>
+    Public Sub LePreferiteDalMenuValgonoOvunque()
+        Esegui(Sub()
+                   IO.File.WriteAllText(Percorso("Impostazioni.irt"), "0|0.110.180|False|Calm Radio - Zen|False|False|n||True|True|0||255.255.255|False")
+                   frmMain.Show()
+                   Assert.Equal("Aggiungi alle preferite", frmMain.mnuPreferita1.Text)
+                   frmMain.mnuPreferita2.PerformClick()
+                   Assert.Equal("Calm Radio - Zen§0|", IO.File.ReadAllText(Percorso("Preferite.irt")).Trim())
+
+                   frmMain.CaricaImpostazioni(True)
+                   Assert.Equal("Rimuovi dalle preferite", frmMain.mnuPreferita1.Text)
+                   Assert.Equal("Rimuovi dalle preferite", frmMain.mnuPreferita2.Text)
+                   frmWebRadio.Show()
+                   frmWebRadio.chkPreferite.Checked = True
+                   Assert.Equal({"Calm Radio - Zen"}, StazioniVisibili())
+
+                   frmMain.mnuPreferita1.PerformClick()
+                   frmMain.CaricaImpostazioni(True)
+                   Assert.Equal("Aggiungi alle preferite", frmMain.mnuPreferita1.Text)
+                   frmWebRadio.chkPreferite.Checked = False
+                   frmWebRadio.chkPreferite.Checked = True
+                   Assert.Empty(StazioniVisibili())
+               End Sub)
+    End Sub
+
+    Private Shared Function StazioniVisibili() As String()
+        Return frmWebRadio.grdWebRadio.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells(0).Value)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' "BhAva DevatAti" with no settings file writes a playlist with three different Shanti
+    ''' kiirtan and plays it.
+    ''' </summary>
+    <Fact>
+    Public Sub BhAvaDevatAtiSenzaImpostazioniSuonaTreShantiKiirtan()
+        Esegui(Sub()
+                   frmMain.Show()
+                   frmMain.msNomeWebRadio = "BhAva DevatAti"
+                   frmMain.mbtTipologia = 1
+                   frmMain.mnuPlay.PerformClick()
+                   Assert.Equal(Application.StartupPath & "\bhava_devatati.wpl", frmPlayer.wmpPlayer.URL)
+                   Dim lasKiirtan() As String = IO.File.ReadAllLines(Percorso("bhava_devatati.wpl")).Where(Function(r) r.Contains("/shanti_kiirtan/")).ToArray()
+                   Assert.Equal(3, lasKiirtan.Distinct().Count())
+               End Sub)
+    End Sub
+
+End Class
