@@ -222,14 +222,15 @@ Public Class frmSfondo
 #Region "Procedure Pubbliche"
     ''' <summary>
     ''' Static lbPrimaVolta belongs to this form instance. The first call creates one frmSfondoPlus
-    ''' for each screen other than DISPLAY1, and every later call only copies BackColor to them.
+    ''' for each screen other than the primary one (where this form stands), and every later call
+    ''' only copies BackColor to them.
     ''' </summary>
     Public Sub GestisciSchermi()
         Static lbPrimaVolta As Boolean
         Dim lSchermi() As Screen = Screen.AllScreens
-        ' Counts every screen, DISPLAY1 included, so a form's slot in goSchermi matches its
+        ' Counts every screen, the primary included, so a form's slot in goSchermi matches its
         ' screen's place in Screen.AllScreens. Other loops skip slot 0 as this form, which holds
-        ' only while DISPLAY1 comes first. goSchermi needs a slot for each screen; a short array
+        ' only while the primary screen comes first. goSchermi needs a slot for each screen; a short array
         ' throws here and the error is logged.
         Dim liFrmSfondoPlus As Integer
 
@@ -238,7 +239,7 @@ Public Class frmSfondo
                 lbPrimaVolta = True
             Else
                 For Each item In lSchermi
-                    If item.DeviceName <> "\\.\DISPLAY1" Then
+                    If Not item.Primary Then
                         goSchermi(liFrmSfondoPlus).BackColor = Me.BackColor
                     End If
 
@@ -248,7 +249,7 @@ Public Class frmSfondo
             End If
 
             For Each item In lSchermi
-                If item.DeviceName <> "\\.\DISPLAY1" Then
+                If Not item.Primary Then
                     goSchermi(liFrmSfondoPlus) = New frmSfondoPlus
                     goSchermi(liFrmSfondoPlus).FormBorderStyle = Windows.Forms.FormBorderStyle.None
                     goSchermi(liFrmSfondoPlus).MaximizeBox = False

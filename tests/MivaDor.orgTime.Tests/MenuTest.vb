@@ -73,6 +73,27 @@ Public Class MenuTest
         Assert.EndsWith("Player: stop" & Environment.NewLine & "Voce: Nàmaskár, " & Environment.NewLine, lsUscita)
     End Sub
 
+    ''' <summary>
+    ''' Schermo intero, Orario: the full-screen clock, alone on the one screen; Esc closes it.
+    ''' </summary>
+    <Fact>
+    Public Sub OrarioMostraLOrologioASchermoIntero()
+        Esegui(Sub()
+                   frmMain.Show()
+                   frmMain.mnuOrario.PerformClick()
+                   Dim loSfondo As frmSfondo = frmSfondo
+                   Assert.True(gbFrmSfondoOpen)
+                   Assert.True(loSfondo.Visible)
+                   Assert.Equal(Format(Now, "HH:mm"), loSfondo.lblOrario.Text)
+                   Assert.Empty(Application.OpenForms.OfType(Of frmSfondoPlus))
+
+                   Dim loTasto As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                   loTasto.Invoke(loSfondo, {New KeyEventArgs(Keys.Escape)})
+                   Assert.True(loSfondo.IsDisposed)
+                   Assert.False(gbFrmSfondoOpen)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub IlClicSinistroSullIconaApreIlMenu()
         Esegui(Sub()
