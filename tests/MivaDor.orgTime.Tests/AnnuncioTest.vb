@@ -4,11 +4,13 @@
 Public Class AnnuncioTest
 
     ''' <summary>
-    ''' Makes frmMain remember an hour already told other than the current one, as at the turn of
-    ''' the hour.
+    ''' Makes frmMain remember the hour before the current one as the one last told (time and
+    ''' fast notice), as at the turn of the hour.
     ''' </summary>
     Private Shared Sub OraPrecedente()
-        GetType(frmMain).GetField("msMemFasciaOraria", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frmMain, Format(Now.AddHours(-1), "dd/MM/yyyy HH"))
+        Dim loCampi As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(frmMain).GetField("msMemFasciaOraria", loCampi).SetValue(frmMain, Format(Now.AddHours(-1), "dd/MM/yyyy HH"))
+        GetType(frmMain).GetField("mbtMemShowHour", loCampi).SetValue(frmMain, CByte(Now.AddHours(-1).Hour))
     End Sub
 
     Private Shared Function Righe(ByVal psUscita As String, ByVal psInizio As String) As String()
@@ -17,7 +19,7 @@ Public Class AnnuncioTest
 
     ''' <summary>
     ''' The first tick only records the hour; at the turn of the next the time and a saying are
-    ''' told once, and the saying is shown while it is spoken.
+    ''' told once, the saying shown while it is spoken, and the fast notice of the day follows.
     ''' </summary>
     <Fact>
     Public Sub OgniOraDiceOrarioEAforismaUnaVolta()
@@ -32,7 +34,8 @@ Public Class AnnuncioTest
                                             Assert.False(frmMain.lblSaggio.Visible)
                                         End Sub)
         Assert.Equal({"Voce: Sono le ore " & Now.Hour & If(Now.Minute > 0, " e " & Now.Minute, "")}, Righe(lsUscita, "Voce: Sono le ore"))
-        Dim lasAforisma() As String = Righe(lsUscita, "Voce: ").Where(Function(r) Not r.StartsWith("Voce: Sono le ore") AndAlso Not r.StartsWith("Voce: Nàmaskár")).ToArray()
+        Assert.Single(Righe(lsUscita, "Voce: Oggi è, ecadasci"))
+        Dim lasAforisma() As String = Righe(lsUscita, "Voce: ").Where(Function(r) Not r.StartsWith("Voce: Sono le ore") AndAlso Not r.StartsWith("Voce: Nàmaskár") AndAlso Not r.StartsWith("Voce: Oggi")).ToArray()
         Assert.Single(lasAforisma)
         Assert.Matches("^Voce: .+ - .+$", lasAforisma(0))
         Assert.True(lbMostrato)
@@ -54,7 +57,7 @@ Public Class AnnuncioTest
                                             frmMain.mnuRipetiUltimoAforsima.Enabled = True
                                             frmMain.mnuRipetiUltimoAforsima.PerformClick()
                                         End Sub)
-        Dim lasVoce() As String = Righe(lsUscita, "Voce: ")
+        Dim lasVoce() As String = Righe(lsUscita, "Voce: ").Where(Function(r) Not r.StartsWith("Voce: Oggi")).ToArray()
         Assert.Equal(2, lasVoce.Length)
         Assert.StartsWith("Voce: Sono le ore", lasVoce(0))
         Assert.DoesNotContain(" - ", lasVoce(1))
@@ -72,7 +75,7 @@ Public Class AnnuncioTest
                                             Scatta(frmMain.tmrAllarme)
                                             frmMain.mnuRipetiUltimoAforsima.PerformClick()
                                         End Sub)
-        Dim lasVoce() As String = Righe(lsUscita, "Voce: ").Where(Function(r) Not r.StartsWith("Voce: Sono le ore") AndAlso Not r.StartsWith("Voce: Nàmaskár")).ToArray()
+        Dim lasVoce() As String = Righe(lsUscita, "Voce: ").Where(Function(r) Not r.StartsWith("Voce: Sono le ore") AndAlso Not r.StartsWith("Voce: Nàmaskár") AndAlso Not r.StartsWith("Voce: Oggi")).ToArray()
         Assert.Equal(2, lasVoce.Length)
         Assert.Equal(lasVoce(0), lasVoce(1))
     End Sub
