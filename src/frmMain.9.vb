@@ -378,6 +378,9 @@ Partial Public Class frmMain
 
                     Next
 
+                    'Letta la data, la risposta si chiude: terrebbe occupata una connessione al server
+                    loRes.Close()
+
                     Dim ldAdesso As Date = IO.File.GetLastWriteTime(Application.StartupPath & "\MivaDor.org Time.exe")
 
                     'Verifica se è presente la libreria necessaria al programma
