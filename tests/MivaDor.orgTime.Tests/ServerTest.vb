@@ -19,6 +19,7 @@ Public Class ServerTest
         moServer = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ServerWeb.exe") & """ " & liPorta & " """ & msDati & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         moServer.StandardOutput.ReadLine()
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & liPorta)
+        
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -95,33 +96,68 @@ Public Class ServerTest
     End Sub
 
     ''' <summary>
-    ''' With a newer exe on the server the start downloads the missing components, offers the
-    ''' update and downloads it as _MivaDor.org Time.exe.
+    ''' Puts the components in the server's folder and its exe, dated pdData.
     ''' </summary>
-    <Fact>
-    Public Sub LaNuovaVersioneSiScarica()
+    Private Function Pubblica(ByVal pdData As Date) As Byte()
         Dim lsPubblici As String = IO.Path.Combine(msDati, "Pubblici")
         For Each lsFile As String In {"Interop.WMPLib.dll", "AxInterop.WMPLib.dll", "Sveglia.wav"}
             IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, lsFile), IO.Path.Combine(lsPubblici, lsFile))
         Next
-        IO.File.WriteAllText(IO.Path.Combine(lsPubblici, "MivaDor.org Time.exe"), "nuova versione")
-        Dim lasMessaggi As List(Of String) = Nothing
+        Dim labEseguibile(999999) As Byte
+        Call New Random(1).NextBytes(labEseguibile)
+        IO.File.WriteAllBytes(IO.Path.Combine(lsPubblici, "MivaDor.org Time.exe"), labEseguibile)
+        IO.File.SetLastWriteTime(IO.Path.Combine(lsPubblici, "MivaDor.org Time.exe"), pdData)
+        Return labEseguibile
+    End Function
+
+    ''' <summary>
+    ''' Shows frmMain, answering Yes to its messages, until the one that starts with psUltimo.
+    ''' </summary>
+    Private Shared Function Avvia(ByVal psUltimo As String) As List(Of String)
+        Dim lasMessaggi As List(Of String) = RispondiSi()
+        frmMain.Show()
+        Dim ldFine As Date = Now.AddSeconds(30)
+        Do Until lasMessaggi.Any(Function(m) m.StartsWith(psUltimo)) OrElse Now > ldFine
+            Attendi(100)
+        Loop
+        Return lasMessaggi
+    End Function
+
+    ''' <summary>
+    ''' With a newer exe on the server the start offers the update and downloads it as
+    ''' _MivaDor.org Time.exe.
+    ''' </summary>
+    <Fact>
+    Public Sub LaNuovaVersioneSiScarica()
+        Dim labNuovaVersione() As Byte = Pubblica(New Date(2030, 1, 1))
         Esegui(Sub()
-                   lasMessaggi = RispondiSi()
-                   Dim loMain As frmMain = frmMain
-                   loMain.Show()
-                   Dim ldFine As Date = Now.AddSeconds(30)
-                   Do Until lasMessaggi.Count = 4 OrElse Now > ldFine
-                       Attendi(100)
-                   Loop
-                   Assert.Equal("nuova versione", IO.File.ReadAllText(Percorso("_MivaDor.org Time.exe")))
                    For Each lsFile As String In {"Interop.WMPLib.dll", "AxInterop.WMPLib.dll", "Sveglia.wav"}
-                       Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(lsPubblici, lsFile)), IO.File.ReadAllBytes(Percorso(lsFile)))
+                       IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, lsFile), Percorso(lsFile))
+                   Next
+                   IO.File.WriteAllText(Percorso("MivaDor.org Time.exe"), "")
+                   Dim lasMessaggi As List(Of String) = Avvia("Installazione avvenuta con successo!")
+                   Assert.Equal(2, lasMessaggi.Count)
+                   Assert.StartsWith("È disponibile una nuova versione di MivaDor.org Time.", lasMessaggi(0))
+                   Assert.Equal(labNuovaVersione, IO.File.ReadAllBytes(Percorso("_MivaDor.org Time.exe")))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The components missing beside the program are downloaded at the start; an older exe on the
+    ''' server offers no update.
+    ''' </summary>
+    <Fact>
+    Public Sub IComponentiMancantiSiScaricano()
+        Pubblica(New Date(2020, 1, 1))
+        Esegui(Sub()
+                   IO.File.WriteAllText(Percorso("MivaDor.org Time.exe"), "")
+                   Dim lasMessaggi As List(Of String) = Avvia("I componenti aggiuntivi sono stati installati correttamente.")
+                   Attendi(500)
+                   Assert.Equal(2, lasMessaggi.Count)
+                   For Each lsFile As String In {"Interop.WMPLib.dll", "AxInterop.WMPLib.dll", "Sveglia.wav"}
+                       Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(msDati, "Pubblici", lsFile)), IO.File.ReadAllBytes(Percorso(lsFile)))
                    Next
                End Sub)
-        Assert.Equal(4, lasMessaggi.Count)
-        Assert.StartsWith("È disponibile una nuova versione di MivaDor.org Time.", lasMessaggi(2))
-        Assert.StartsWith("Installazione avvenuta con successo!", lasMessaggi(3))
     End Sub
 
 End Class
