@@ -888,6 +888,17 @@ Public Class frmWebRadio
                 End If
             End If
 
+            ' What Seleziona would choose: BhAva DevatAti only on the Kiirtan page.
+            If rdbWebRadio.Checked Or rdbKiirtan.Checked Then
+                If chkBhAvaDevatAti.Checked And rdbKiirtan.Checked Then
+                    Memorizzare = "BhAva DevatAti§" & pbtTipologia
+                Else
+                    Memorizzare = CStr(Me.grdWebRadio.Rows(grdWebRadio.SelectedRows(0).Index).Cells(0).Value & "§" & pbtTipologia)
+                End If
+            ElseIf rdbFiles.Checked Then
+                Memorizzare = txtFile.Text & "§" & pbtTipologia
+            End If
+
             ' When the file exists, the other fields are copied unchanged and only slot pbtNum is
             ' replaced.
             If IO.File.Exists(Application.StartupPath & "\SceltaRapida.irt") Then
@@ -902,15 +913,6 @@ Public Class frmWebRadio
                 ' The existing line must split into at least six fields, since IndVet(0) to
                 ' IndVet(5) are read below.
                 Dim IndVet() As String = Split(psRiga, "|")
-                If rdbWebRadio.Checked Or rdbKiirtan.Checked Then
-                    If chkBhAvaDevatAti.Checked Then
-                        Memorizzare = "BhAva DevatAti§" & pbtTipologia
-                    Else
-                        Memorizzare = CStr(Me.grdWebRadio.Rows(grdWebRadio.SelectedRows(0).Index).Cells(0).Value & "§" & pbtTipologia)
-                    End If
-                ElseIf rdbFiles.Checked Then
-                    Memorizzare = txtFile.Text & "§" & pbtTipologia
-                End If
                 ' File number 1 can be reused here only because the reader above has already
                 ' closed it.
                 FileOpen(1, Application.StartupPath & "\SceltaRapida.irt", OpenMode.Output)
@@ -945,11 +947,6 @@ Public Class frmWebRadio
                 ' A new file is written with five "|" separators, giving the six fields that the
                 ' branch above expects on later calls.
                 FileOpen(1, Application.StartupPath & "\SceltaRapida.irt", OpenMode.Output)
-                If rdbWebRadio.Checked Or rdbKiirtan.Checked Then
-                    Memorizzare = CStr(Me.grdWebRadio.Rows(grdWebRadio.SelectedRows(0).Index).Cells(0).Value & "§" & pbtTipologia)
-                ElseIf rdbFiles.Checked Then
-                    Memorizzare = txtFile.Text & "§" & pbtTipologia
-                End If
                 Select Case pbtNum
                     Case 1
                         Print(1, Memorizzare & "|" & "|" & "|" & "|" & "|")

@@ -9,7 +9,7 @@ Imports System.Runtime.ExceptionServices
 ''' </summary>
 Friend Module Programma
 
-    Private ReadOnly masFileProgramma() As String = {"Impostazioni.irt", "Setup.irt", "Preferite.irt", "Sveglia.irt", "Avvisi.irt", "bhava_devatati.irt", "bhava_devatati.wpl", "Log.txt", "Sveglia.wav", "Interop.WMPLib.dll", "AxInterop.WMPLib.dll", "MivaDor.org Time.exe", "_MivaDor.org Time.exe"}
+    Private ReadOnly masFileProgramma() As String = {"Impostazioni.irt", "Setup.irt", "Preferite.irt", "SceltaRapida.irt", "Sveglia.irt", "Avvisi.irt", "bhava_devatati.irt", "bhava_devatati.wpl", "Log.txt", "Sveglia.wav", "Interop.WMPLib.dll", "AxInterop.WMPLib.dll", "MivaDor.org Time.exe", "_MivaDor.org Time.exe"}
 
     ''' <summary>
     ''' A failure inside a dialog's own loop, thrown again when the test ends.

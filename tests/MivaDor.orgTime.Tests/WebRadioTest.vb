@@ -59,6 +59,35 @@ Public Class WebRadioTest
     End Function
 
     ''' <summary>
+    ''' A quick-choice button stores what Seleziona would choose: BhAva DevatAti on the Kiirtan page
+    ''' with the box checked, also into a new SceltaRapida.irt, and the selected station on the Web
+    ''' Radio page, where the box stays checked but hidden.
+    ''' </summary>
+    <Fact>
+    Public Sub LaSceltaRapidaMemorizzaCiòCheSiSceglierebbe()
+        Esegui(Sub()
+                   frmMain.msUsername = "utentedemo"
+                   RispondiSi()
+                   frmWebRadio.Tipologia = "1"
+                   frmWebRadio.Show()
+                   frmWebRadio.chkBhAvaDevatAti.Checked = True
+                   frmWebRadio.btn1.PerformClick()
+                   Assert.Equal("BhAva DevatAti§1", SceltaRapida()(0))
+
+                   frmWebRadio.rdbWebRadio.PerformClick()
+                   With frmWebRadio.grdWebRadio
+                       .CurrentCell = .Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = ".113FM The Lounge").Cells(0)
+                   End With
+                   frmWebRadio.btn2.PerformClick()
+                   Assert.Equal({"BhAva DevatAti§1", ".113FM The Lounge§0"}, SceltaRapida().Take(2))
+               End Sub)
+    End Sub
+
+    Private Shared Function SceltaRapida() As String()
+        Return IO.File.ReadAllText(Percorso("SceltaRapida.irt")).Trim().Split("|"c)
+    End Function
+
+    ''' <summary>
     ''' "BhAva DevatAti" with no settings file writes a playlist with three different Shanti
     ''' kiirtan and plays it.
     ''' </summary>
