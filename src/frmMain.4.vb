@@ -287,14 +287,18 @@ Partial Public Class frmMain
                     If InStr(moWebClient.BaseAddress, "MivaDor.org Time.exe") > 0 Then
                         MessageBox.Show("Installazione avvenuta con successo! Il programma verrà riavviato.", "MivaDor.org Time", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                         ' mbRiavvia is set before Close, so closing code can tell that the form is
-                        ' shutting down to restart.
+                        ' shutting down to restart. Before Close the form is enabled (Mono ignores
+                        ' Close on a disabled form) and the icon, which the greeting may have shown
+                        ' again meanwhile, hidden (one left in the tray crashes Mono's exit).
                         mbRiavvia = True
+                        Enabled = True
+                        ntfTrayIcon.Visible = False
                         Me.Close()
+                        Exit Sub
                     End If
                 End If
             End If
-            ' Runs after cancel, error and success alike, including after Close has been called
-            ' above.
+            ' Runs after cancel, error and any other download, not after Close above.
             ntfTrayIcon.Visible = True
             Enabled = True
         Catch ex As Exception

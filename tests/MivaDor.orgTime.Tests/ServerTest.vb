@@ -115,7 +115,11 @@ Public Class ServerTest
     ''' </summary>
     Private Shared Function Avvia(ByVal psUltimo As String) As List(Of String)
         Dim lasMessaggi As List(Of String) = RispondiSi()
-        frmMain.Show()
+        Try
+            frmMain.Show()
+        Catch ex As ObjectDisposedException
+            ' The update can close frmMain while its Load still runs, and Mono's Show then fails.
+        End Try
         Dim ldFine As Date = Now.AddSeconds(30)
         Do Until lasMessaggi.Any(Function(m) m.StartsWith(psUltimo)) OrElse Now > ldFine
             Attendi(100)
@@ -124,8 +128,8 @@ Public Class ServerTest
     End Function
 
     ''' <summary>
-    ''' With a newer exe on the server the start offers the update and downloads it as
-    ''' _MivaDor.org Time.exe.
+    ''' With a newer exe on the server the start offers the update, downloads it as
+    ''' _MivaDor.org Time.exe and closes the program for the updater.
     ''' </summary>
     <Fact>
     Public Sub LaNuovaVersioneSiScarica()
@@ -135,10 +139,13 @@ Public Class ServerTest
                        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, lsFile), Percorso(lsFile))
                    Next
                    IO.File.WriteAllText(Percorso("MivaDor.org Time.exe"), "")
+                   Dim loMain As frmMain = frmMain
                    Dim lasMessaggi As List(Of String) = Avvia("Installazione avvenuta con successo!")
                    Assert.Equal(2, lasMessaggi.Count)
                    Assert.StartsWith("È disponibile una nuova versione di MivaDor.org Time.", lasMessaggi(0))
                    Assert.Equal(labNuovaVersione, IO.File.ReadAllBytes(Percorso("_MivaDor.org Time.exe")))
+                   Attendi(500)
+                   Assert.True(loMain.IsDisposed)
                End Sub)
     End Sub
 
