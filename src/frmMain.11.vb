@@ -94,166 +94,175 @@ Partial Public Class frmMain
         Dim schermo As Screen
         Dim indiceArray As Integer
 
-        If File.Exists(Application.StartupPath & "\" & "Sveglia.irt") Then
+        Try
+            If File.Exists(Application.StartupPath & "\" & "Sveglia.irt") Then
 
-            Riga = ""
-            Dim Schermi() As Screen
-            Schermi = Screen.AllScreens
+                Riga = ""
+                Dim Schermi() As Screen
+                Schermi = Screen.AllScreens
 
-            ' Input stops at a comma as well as at a line end, so a row with a comma outside
-            ' quotes is read as separate rows.
-            FileOpen(1, Application.StartupPath & "\" & "Sveglia.irt", OpenMode.Input)
-            x = 0
-            While Not EOF(1)
+                ' Each row is read whole, commas in the description included. Number 3 stays open
+                ' while an alarm shows, so what the alarm starts (the web radio) can open number 1.
+                FileOpen(3, Application.StartupPath & "\" & "Sveglia.irt", OpenMode.Input)
+                x = 0
+                While Not EOF(3)
 
-                Input(1, Riga)
-                ' A row needs at least 13 fields. A shorter or empty row makes the Chiavi indexing
-                ' throw.
-                Chiavi = Split(Riga, "|")
+                    Riga = LineInput(3)
+                    ' A row needs at least 13 fields. A shorter or empty row is passed over.
+                    Chiavi = Split(Riga, "|")
+                    If UBound(Chiavi) < 12 Then Continue While
 
-                ' Hour and minute must be two digits, such as "07" and "05". This check wraps
-                ' both the one-off branch and the weekday branch.
-                If Format(Now.Hour, "00") = Chiavi(1) And
-                Format(Now.Minute, "00") = Chiavi(2) Then
+                    ' Hour and minute must be two digits, such as "07" and "05". This check wraps
+                    ' both the one-off branch and the weekday branch.
+                    If Format(Now.Hour, "00") = Chiavi(1) And
+                    Format(Now.Minute, "00") = Chiavi(2) Then
 
-                    ' A row with all seven weekday flags False is a one-off alarm: field 0 must
-                    ' match today's date exactly as Now.Date.ToString prints it in the current
-                    ' culture, without the time part.
-                    If Now.Date.ToString = Chiavi(0) & " 00:00:00" And Not CBool(Chiavi(4)) And Not CBool(Chiavi(5)) And Not CBool(Chiavi(6)) And Not CBool(Chiavi(7)) And Not CBool(Chiavi(8)) And Not CBool(Chiavi(9)) And Not CBool(Chiavi(10)) Then
+                        ' A row with all seven weekday flags False is a one-off alarm: field 0 must
+                        ' match today's date as frmSveglia writes it, the date alone in the current
+                        ' culture.
+                        If CStr(Now.Date) = Chiavi(0) And Not CBool(Chiavi(4)) And Not CBool(Chiavi(5)) And Not CBool(Chiavi(6)) And Not CBool(Chiavi(7)) And Not CBool(Chiavi(8)) And Not CBool(Chiavi(9)) And Not CBool(Chiavi(10)) Then
 
-                        ' The key made from all 13 fields stops the same row firing again on later
-                        ' ticks within the same minute.
-                        If istrTimeAttuale <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
+                            ' The key made from all 13 fields stops the same row firing again on later
+                            ' ticks within the same minute.
+                            If istrTimeAttuale <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
 
-                            If CBool(Chiavi(12)) Then
+                                If CBool(Chiavi(12)) Then
 
-                                mnuPlayWebRadio_Click(sender, e)
-
-                            End If
-
-                            ' Stored before the dialog opens, so the ticks after it closes still
-                            ' see this row as already fired.
-                            Me.istrTimeAttuale = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
-
-                            ' ShowDialog keeps pumping messages. A running timer would re-enter
-                            ' this handler while the alarm is open.
-                            tmrSveglia.Enabled = False
-                            frmAlarm.Descrizione = Chiavi(3)
-                            frmAlarm.Sveglia = CBool(Chiavi(11))
-
-
-                            frmAlarmSfondo.WindowState = FormWindowState.Maximized
-                            frmAlarmSfondo.Show()
-
-                            For Each schermo In Schermi
-
-                                ' The screen named \\.\DISPLAY1 uses the default frmAlarmSfondo
-                                ' and frmAlarm. Every other screen gets its own new background
-                                ' form.
-                                If schermo.DeviceName <> "\\.\DISPLAY1" Then
-
-                                    moSchermi(indiceArray) = New frmAlarmSfondo
-                                    moSchermi(indiceArray).Show()
-                                    ' Move the form onto the target screen before maximizing, so
-                                    ' it fills that monitor. For example, a screen at Left 1920
-                                    ' puts the form at 1930.
-                                    moSchermi(indiceArray).Left = schermo.Bounds.Left + 10
-                                    moSchermi(indiceArray).Top = schermo.Bounds.Top + 10
-                                    moSchermi(indiceArray).WindowState = FormWindowState.Maximized
-
-                                Else
-
-                                    frmAlarm.Left = 0
-                                    frmAlarm.Top = 0
+                                    mnuPlayWebRadio_Click(sender, e)
 
                                 End If
 
-                                ' Counts every screen, including DISPLAY1, so each moSchermi slot
-                                ' matches its screen's position in Schermi. moSchermi must have at
-                                ' least that many slots.
-                                indiceArray += 1
+                                ' Stored before the dialog opens, so the ticks after it closes still
+                                ' see this row as already fired.
+                                Me.istrTimeAttuale = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
+
+                                ' ShowDialog keeps pumping messages. A running timer would re-enter
+                                ' this handler while the alarm is open.
+                                tmrSveglia.Enabled = False
+                                frmAlarm.Descrizione = Chiavi(3)
+                                frmAlarm.Sveglia = CBool(Chiavi(11))
 
 
-                            Next
+                                frmAlarmSfondo.WindowState = FormWindowState.Maximized
+                                frmAlarmSfondo.Show()
 
-                            frmAlarm.ShowDialog()
+                                indiceArray = 0
+                                For Each schermo In Schermi
+
+                                    ' The screen named \\.\DISPLAY1 uses the default frmAlarmSfondo
+                                    ' and frmAlarm. Every other screen gets its own new background
+                                    ' form.
+                                    If schermo.DeviceName <> "\\.\DISPLAY1" Then
+
+                                        moSchermi(indiceArray) = New frmAlarmSfondo
+                                        moSchermi(indiceArray).Show()
+                                        ' Move the form onto the target screen before maximizing, so
+                                        ' it fills that monitor. For example, a screen at Left 1920
+                                        ' puts the form at 1930.
+                                        moSchermi(indiceArray).Left = schermo.Bounds.Left + 10
+                                        moSchermi(indiceArray).Top = schermo.Bounds.Top + 10
+                                        moSchermi(indiceArray).WindowState = FormWindowState.Maximized
+
+                                    Else
+
+                                        frmAlarm.Left = 0
+                                        frmAlarm.Top = 0
+
+                                    End If
+
+                                    ' Counts every screen, including DISPLAY1, so each moSchermi slot
+                                    ' matches its screen's position in Schermi. moSchermi must have at
+                                    ' least that many slots.
+                                    indiceArray += 1
 
 
-                            ' Walks the screens in the same order, so it disposes exactly the
-                            ' forms created above.
-                            indiceArray = 0
-                            For Each schermo In Schermi
-                                If schermo.DeviceName <> "\\.\DISPLAY1" Then moSchermi(indiceArray).Dispose()
-                                indiceArray += 1
-                            Next
-                            tmrSveglia.Enabled = True
+                                Next
+
+                                frmAlarm.ShowDialog()
 
 
-                        End If
-                    End If
+                                ' Walks the screens in the same order, so it disposes exactly the
+                                ' forms created above.
+                                indiceArray = 0
+                                For Each schermo In Schermi
+                                    If schermo.DeviceName <> "\\.\DISPLAY1" Then moSchermi(indiceArray).Dispose()
+                                    indiceArray += 1
+                                Next
+                                tmrSveglia.Enabled = True
 
-
-                    ' Fields 4 to 10 map Monday to Sunday. The alarm fires when today's flag is
-                    ' True.
-                    If ((Now.DayOfWeek = DayOfWeek.Monday And CBool(Chiavi(4))) Or (Now.DayOfWeek = DayOfWeek.Tuesday And CBool(Chiavi(5))) Or (Now.DayOfWeek = DayOfWeek.Wednesday And CBool(Chiavi(6))) Or (Now.DayOfWeek = DayOfWeek.Thursday And CBool(Chiavi(7))) Or (Now.DayOfWeek = DayOfWeek.Friday And CBool(Chiavi(8))) Or (Now.DayOfWeek = DayOfWeek.Saturday And CBool(Chiavi(9))) Or (Now.DayOfWeek = DayOfWeek.Sunday And CBool(Chiavi(10)))) Then
-
-                        If istrTimeAttuale <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
-                            If CBool(Chiavi(12)) Then
-
-                                mnuPlayWebRadio_Click(sender, e)
 
                             End If
-
-                            Me.istrTimeAttuale = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
-                            tmrSveglia.Enabled = False
-                            frmAlarm.Descrizione = Chiavi(3)
-                            frmAlarm.Sveglia = CBool(Chiavi(11))
+                        End If
 
 
-                            frmAlarmSfondo.WindowState = FormWindowState.Maximized
-                            frmAlarmSfondo.Show()
+                        ' Fields 4 to 10 map Monday to Sunday. The alarm fires when today's flag is
+                        ' True.
+                        If ((Now.DayOfWeek = DayOfWeek.Monday And CBool(Chiavi(4))) Or (Now.DayOfWeek = DayOfWeek.Tuesday And CBool(Chiavi(5))) Or (Now.DayOfWeek = DayOfWeek.Wednesday And CBool(Chiavi(6))) Or (Now.DayOfWeek = DayOfWeek.Thursday And CBool(Chiavi(7))) Or (Now.DayOfWeek = DayOfWeek.Friday And CBool(Chiavi(8))) Or (Now.DayOfWeek = DayOfWeek.Saturday And CBool(Chiavi(9))) Or (Now.DayOfWeek = DayOfWeek.Sunday And CBool(Chiavi(10)))) Then
 
-                            For Each schermo In Schermi
-                                If schermo.DeviceName <> "\\.\DISPLAY1" Then
+                            If istrTimeAttuale <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
+                                If CBool(Chiavi(12)) Then
 
-                                    moSchermi(indiceArray) = New frmAlarmSfondo
-                                    moSchermi(indiceArray).Show()
-                                    moSchermi(indiceArray).Left = schermo.Bounds.Left + 10
-                                    moSchermi(indiceArray).Top = schermo.Bounds.Top + 10
-                                    moSchermi(indiceArray).WindowState = FormWindowState.Maximized
-
-                                Else
-
-                                    frmAlarm.Left = 0
-                                    frmAlarm.Top = 0
+                                    mnuPlayWebRadio_Click(sender, e)
 
                                 End If
 
-                                indiceArray += 1
-                            Next
-
-                            frmAlarm.ShowDialog()
-
-
-                            indiceArray = 0
-                            For Each schermo In Schermi
-                                If schermo.DeviceName <> "\\.\DISPLAY1" Then moSchermi(indiceArray).Dispose()
-                                indiceArray += 1
-                            Next
-                            tmrSveglia.Enabled = True
+                                Me.istrTimeAttuale = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
+                                tmrSveglia.Enabled = False
+                                frmAlarm.Descrizione = Chiavi(3)
+                                frmAlarm.Sveglia = CBool(Chiavi(11))
 
 
+                                frmAlarmSfondo.WindowState = FormWindowState.Maximized
+                                frmAlarmSfondo.Show()
+
+                                indiceArray = 0
+                                For Each schermo In Schermi
+                                    If schermo.DeviceName <> "\\.\DISPLAY1" Then
+
+                                        moSchermi(indiceArray) = New frmAlarmSfondo
+                                        moSchermi(indiceArray).Show()
+                                        moSchermi(indiceArray).Left = schermo.Bounds.Left + 10
+                                        moSchermi(indiceArray).Top = schermo.Bounds.Top + 10
+                                        moSchermi(indiceArray).WindowState = FormWindowState.Maximized
+
+                                    Else
+
+                                        frmAlarm.Left = 0
+                                        frmAlarm.Top = 0
+
+                                    End If
+
+                                    indiceArray += 1
+                                Next
+
+                                frmAlarm.ShowDialog()
+
+
+                                indiceArray = 0
+                                For Each schermo In Schermi
+                                    If schermo.DeviceName <> "\\.\DISPLAY1" Then moSchermi(indiceArray).Dispose()
+                                    indiceArray += 1
+                                Next
+                                tmrSveglia.Enabled = True
+
+
+                            End If
                         End If
                     End If
-                End If
 
-                x = x + 1
-            End While
+                    x = x + 1
+                End While
 
-            FileClose(1)
+                FileClose(3)
 
 
-        End If
+            End If
+
+        Catch ex As Exception
+            FileClose(3)
+            tmrSveglia.Enabled = True
+            ScriviFileLog("tmrSveglia_Tick", Err.Number, Err.Description)
+        End Try
 
     End Sub
 

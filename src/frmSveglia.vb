@@ -86,6 +86,8 @@ Public Class frmSveglia
             While Not EOF(1)
                 lsLinea = LineInput(1)
                 lsCampi = Split(lsLinea, "|")
+                ' A line with fewer than 13 fields, such as an empty last line, is passed over.
+                If UBound(lsCampi) < 12 Then Continue While
                 grdSveglia.Rows.Add()
                 ' Column 0 gets a fixed layout that later Mid calls depend on: ten date
                 ' characters, a space, two hour digits, a colon, two minute digits. For example,
@@ -132,18 +134,17 @@ Public Class frmSveglia
 
     ''' <summary>
     ''' Output mode truncates the file, and the whole grid is then written back. In "Modifica" the
-    ''' selected row is updated first so the edit is included. In "Nuovo" the form values are added
+    ''' selected row is updated first, before the file is opened, so the edit is included. In "Nuovo" the form values are added
     ''' as one more line. In "Elimina" neither step runs, so only the remaining rows are saved.
     ''' </summary>
     Private Sub Salva()
         If CampiObbligatori() Then
             ' Pads to two digits, for example "7" becomes "07", so the hour and minute stay at
-            ' characters 12 and 15 of column 0.
-            txtOra.Text = Format(CInt(txtOra.Text), "00")
-            txtMinuti.Text = Format(CInt(txtMinuti.Text), "00")
+            ' characters 12 and 15 of column 0. An emptied box counts as "00".
+            txtOra.Text = Format(Val(txtOra.Text), "00")
+            txtMinuti.Text = Format(Val(txtMinuti.Text), "00")
             Dim lsCampi() As String
             Dim i As Integer
-            FileOpen(1, Application.StartupPath & "\Sveglia.irt", OpenMode.Output)
             If msStatoForm = "Modifica" Then
                 ' This relies on exactly one full row being selected: the designer sets
                 ' FullRowSelect and turns MultiSelect off. Date values at midnight convert to a
@@ -161,6 +162,7 @@ Public Class frmSveglia
                 grdSveglia.SelectedCells.Item(3).Value = chkSveglia.Checked
                 grdSveglia.SelectedCells.Item(4).Value = chkWebRadio.Checked
             End If
+            FileOpen(1, Application.StartupPath & "\Sveglia.irt", OpenMode.Output)
             If grdSveglia.Rows.Count > 0 Then
                 For i = 0 To grdSveglia.Rows.Count - 1
                     ' The day text splits on spaces into tokens 0 to 6, for example "L – – G – –
@@ -246,6 +248,7 @@ Public Class frmSveglia
             End If
 
         Catch ex As Exception
+            FileClose(1)
             ScriviFileLog("btnSalva_Click", Err.Number, Err.Description)
         End Try
     End Sub
@@ -425,6 +428,7 @@ Public Class frmSveglia
             Call SetStatoForm("Nuovo")
             grdSveglia.ClearSelection()
         Catch ex As Exception
+            FileClose(1)
             ScriviFileLog("btnElimina_Click", Err.Number, Err.Description)
         End Try
     End Sub
