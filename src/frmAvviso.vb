@@ -97,7 +97,8 @@ Public Class frmAvviso
             myWebStream = myWebResponse.GetResponseStream()
             myStreamReader = New StreamReader(myWebStream)
 
-            Return myStreamReader.ReadToEnd
+            estraiCodiceHTML = myStreamReader.ReadToEnd
+            myWebResponse.Close()
 
         Catch ex As Exception
             ' Any network or HTTP error gives an empty string, which callers treat as no notice.
@@ -309,6 +310,7 @@ Public Class frmAvviso
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEsci.Click
+        Me.FormAperta = False
         Me.Close()
     End Sub
 End Class

@@ -66,6 +66,7 @@ Public Class frmBhAvaDevatAti
     Private Sub chkKiirtan_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkKiirtan.CheckedChanged
         Try
             Me.rdbShanti.Enabled = Me.chkKiirtan.Checked
+            Me.rdbBhavantu.Enabled = Me.chkKiirtan.Checked
             Me.btnSalva.Enabled = True
         Catch ex As Exception
             ScriviFileLog("chkKiirtan_CheckedChanged", Err.Number, Err.Description)

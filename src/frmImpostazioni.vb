@@ -28,7 +28,7 @@ Public Class frmImpostazioni
                 ' another routine opens it.
                 FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Input, )
                 While Not EOF(1)
-                    Input(1, strReadline)
+                    strReadline = LineInput(1)
                 End While
                 If Trim(strReadline) <> "" Then
                     ' Every favourite is written as "name§type|", so the text ends with "|" and
@@ -100,7 +100,7 @@ Public Class frmImpostazioni
                 Dim bTrovato As Boolean = False
                 FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Input, )
                 While Not EOF(1)
-                    Input(1, strReadline)
+                    strReadline = LineInput(1)
                 End While
                 FileClose(1)
                 arrReadline = Split(strReadline, "|")
@@ -196,7 +196,7 @@ Public Class frmImpostazioni
                     ' The station name is kept in txtWebRadio.Text with every "&" doubled. Each
                     ' read from the box undoes this before it is compared, saved or played.
                     txtWebRadio.Text = Replace(txtWebRadio.Text, "&", "&&")
-                    cmbWebRadio.Text = txtWebRadio.Text
+                    cmbWebRadio.Text = arrLine(3)
                 End If
                 'Nascondi immagine fase lunare
                 If UBound(arrLine) <= 3 Then
@@ -237,13 +237,13 @@ Public Class frmImpostazioni
                     chkEkadashi.Checked = CBool(arrLine(8))
                 End If
                 'Purnima/Amavasia
-                If UBound(arrLine) <= 7 Then
+                If UBound(arrLine) <= 8 Then
                     chkPurnimaAmavasia.Checked = True
                 Else
                     chkPurnimaAmavasia.Checked = CBool(arrLine(9))
                 End If
                 'Web radio tipologia
-                If UBound(arrLine) <= 8 Then
+                If UBound(arrLine) <= 9 Then
                     ' Field 10 is the station type. If it is missing, the type is 0, and an empty
                     ' value also gives frmWebRadio type 0.
                     txtWebRadio.Tag = 0
@@ -413,7 +413,7 @@ Public Class frmImpostazioni
                         Case 1
                             frmPlayer.wmpPlayer.URL = frmMain.CaricaKiirtan(Replace(txtWebRadio.Text, "&&", "&"))
                         Case 2
-                            frmPlayer.wmpPlayer.URL = txtWebRadio.Text
+                            frmPlayer.wmpPlayer.URL = Replace(txtWebRadio.Text, "&&", "&")
                     End Select
                     ' NotifyIcon.Text must be shorter than 64 characters. A 70-character name
                     ' becomes its first 62 characters plus "…", which makes 63.
@@ -519,13 +519,11 @@ Public Class frmImpostazioni
                     Dim strReadline As String = ""
                     FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Input, )
                     While Not EOF(1)
-                        Input(1, strReadline)
+                        strReadline = LineInput(1)
                     End While
                     FileClose(1)
                     FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Output, )
-                    ' The new entry is appended to the last field read. Input() would split a name
-                    ' containing a comma into separate fields, and only the last of those would
-                    ' survive.
+                    ' The new entry is appended to the line read, commas included.
                     Print(1, strReadline & "" & Replace(txtWebRadio.Text, "&&", "&") & "§" & txtWebRadio.Tag & "|")
                     FileClose(1)
                     btnPreferite.Image = pctPreferitiRem.Image
@@ -541,13 +539,13 @@ Public Class frmImpostazioni
                 Dim strReadline As String = ""
                 FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Input, )
                 While Not EOF(1)
-                    Input(1, strReadline)
+                    strReadline = LineInput(1)
                 End While
                 FileClose(1)
-                ' This removes only entries whose name and type both match exactly, including the
-                ' trailing "|". If the same name is stored with a different type, that entry stays
-                ' in the file.
-                strReadline = Replace(strReadline, Replace(txtWebRadio.Text, "&&", "&") & "§" & txtWebRadio.Tag & "|", "")
+                ' This removes only entries whose name and type both match exactly, from the "|"
+                ' before them to the one after. If the same name is stored with a different type,
+                ' that entry stays in the file.
+                strReadline = Mid(Replace("|" & strReadline, "|" & Replace(txtWebRadio.Text, "&&", "&") & "§" & txtWebRadio.Tag & "|", "|"), 2)
                 FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Output, )
                 Print(1, strReadline)
                 FileClose(1)

@@ -23,14 +23,14 @@ Partial Public Class frmMain
                         Input(1, lsNomeTemp)
                     Loop
 
+                    FileClose(1)
+
                     lsNomeTemp = Replace(lsNomeTemp, "#virg#", ",")
                     lsTemp = Split(lsNomeTemp, "|")
 
                     ' The first "|" field must parse as a Boolean. Anything else throws, the error
                     ' is logged, and playback does not start.
                     lsAbilita = CBool(lsTemp(0))
-
-                    FileClose(1)
                 End If
             End If
 
@@ -119,7 +119,7 @@ Partial Public Class frmMain
                 End If
 
                 'Sottofondo Webradio
-                If (Now >= CDate("08/12/" & Now.Year) Or Now <= CDate("06/01/" & Now.Year)) Then
+                If (Now >= DateSerial(Now.Year, 12, 8) Or Now < DateSerial(Now.Year, 1, 7)) Then
                     ntfTrayIcon.Icon = frmChristmas.Icon
                 Else
                     ntfTrayIcon.Icon = Me.Icon
@@ -180,7 +180,7 @@ Partial Public Class frmMain
             frmSfondo.mbPlay = False
 
             'Sottofondo Webradio
-            If (Now >= CDate("08/12/" & Now.Year) Or Now <= CDate("06/01/" & Now.Year)) Then
+            If (Now >= DateSerial(Now.Year, 12, 8) Or Now < DateSerial(Now.Year, 1, 7)) Then
                 ntfTrayIcon.Icon = frmChristmas.Icon
             Else
                 ntfTrayIcon.Icon = Me.Icon
@@ -203,7 +203,7 @@ Partial Public Class frmMain
             Dim lsTemp As String = ""
             ' During the Christmas window the tray text gets the "Auguri - " prefix, so the text
             ' still matches the icon after stopping.
-            If (Now >= CDate("08/12/" & Now.Year) Or Now <= CDate("06/01/" & Now.Year)) Then lsTemp = "Auguri - "
+            If (Now >= DateSerial(Now.Year, 12, 8) Or Now < DateSerial(Now.Year, 1, 7)) Then lsTemp = "Auguri - "
 
             msTrayIconText = lsTemp & "MivaDor.org Time"
             ntfTrayIcon.Text = msTrayIconText

@@ -66,7 +66,7 @@ Partial Public Class frmMain
                                   0.0021 * Sin((2 * E - Ms) * PG / 180) + _
                                   0.0003 * Sin((Mm + 2 * Ms) * PG / 180) + _
                                   0.0004 * Sin((Mm - 2 * Ms) * PG / 180) - _
-                                  0.0003 * ((2 * Mm + Ms) * PG / 180) + 0.0028 - 0.0004 * Cos(Mm * PG / 180) + 0.0003 * Cos(Ms * PG / 180)
+                                  0.0003 * Sin((2 * Mm + Ms) * PG / 180) + 0.0028 - 0.0004 * Cos(Mm * PG / 180) + 0.0003 * Cos(Ms * PG / 180)
         Return JDNew
     End Function
     Public Function LunaPienaSuccessiva()
@@ -154,7 +154,7 @@ Partial Public Class frmMain
                                   0.0021 * Sin((2 * E - Ms) * PG / 180) + _
                                   0.0003 * Sin((Mm + 2 * Ms) * PG / 180) + _
                                   0.0004 * Sin((Mm - 2 * Ms) * PG / 180) - _
-                                  0.0003 * ((2 * Mm + Ms) * PG / 180) - _
+                                  0.0003 * Sin((2 * Mm + Ms) * PG / 180) - _
                                   0.0028 + 0.0004 * Cos(Mm * PG / 180) - 0.0003 * Cos(Ms * PG / 180)
         Return JDNew
     End Function

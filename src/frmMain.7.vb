@@ -45,14 +45,14 @@ Partial Public Class frmMain
                         While Not EOF(1)
                             Input(1, sReadData)
                         End While
+                        FileClose(1)
                         sReadData = Replace(sReadData, "#virg#", ",")
                         ' Fields separated by "|": 0 local-folder flag, 1 folder path, 2 kiirtan
                         ' block, 3 Shanti-or-Bhavantu choice, 4 Sankhadeep mantra, 5 30-minute
                         ' silence block, 6 Krishnabai mantra. A file with fewer fields throws and
-                        ' ends in the Catch.
+                        ' ends in the Catch, the file already closed.
                         sMode = Split(sReadData, "|")
                         bSetup = CBool(sMode(0))
-                        FileClose(1)
                     End If
                     Dim bAum As Boolean = True
                     Dim bSilenzio As Boolean = True
@@ -73,6 +73,7 @@ Partial Public Class frmMain
                         While Not EOF(1)
                             Input(1, sReadData)
                         End While
+                        FileClose(1)
                         sReadData = Replace(sReadData, "#virg#", ",")
                         sMode = Split(sReadData, "|")
                         bSetup = CBool(sMode(0))
@@ -83,7 +84,6 @@ Partial Public Class frmMain
                         bMantraSS = CBool(sMode(4))
                         bSilenzio30m = CBool(sMode(5))
                         bMantraKLT = CBool(sMode(6))
-                        FileClose(1)
                         ' Each run overwrites the same playlist file in the startup folder.
                         FileOpen(2, Application.StartupPath & "\bhava_devatati.wpl", OpenMode.Output)
                         ' Print adds no line break, so each line ends with an explicit CR LF.

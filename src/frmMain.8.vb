@@ -18,9 +18,9 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub DataDigiuno(Optional pbProssimoDigiuno As Boolean = False, Optional pbSilente As Boolean = False)
         Try
-            ' Byte defaults to 0. If no candidate replaces the baseline, it stays 0, and the image
-            ' branches below treat 0 like 2.
-            Dim itbPhaseConfig As Byte = Nothing
+            ' The baseline below follows a new moon, so it starts as 1; a candidate that replaces
+            ' the baseline sets its own.
+            Dim itbPhaseConfig As Byte = 1
 
             Dim lRemainingDays As Byte
             Dim lbSi As Boolean
@@ -75,19 +75,24 @@ Partial Public Class frmMain
 
             If mbPurnimaAmavasya Then
 
-                ' ElseIf means only the first phase in this order that beats the current pick and
-                ' is not before today is taken, even if a later one in the chain would be earlier.
-                ' Here ">=" lets today count.
+                ' As above, each phase that beats the current pick and is not before today takes
+                ' its place, so the earliest one is kept. Here ">=" lets today count.
                 If CDate(NDay(LunaPiena())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaPiena())) >= Now.Date Then
                     lbSi = True
                     ldDlNemxDyEffectiveFast = CDate(NDay(LunaPiena()))
-                ElseIf CDate(NDay(LunaNuova())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaNuova())) >= Now.Date Then
+                End If
+                If CDate(NDay(LunaNuova())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaNuova())) >= Now.Date Then
+                    lbSi = False
                     lbNo = True
                     ldDlNemxDyEffectiveFast = CDate(NDay(LunaNuova()))
-                ElseIf CDate(NDay(LunaPienaPrecedente())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaPienaPrecedente())) >= Now.Date Then
+                End If
+                If CDate(NDay(LunaPienaPrecedente())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaPienaPrecedente())) >= Now.Date Then
                     lbSi = True
+                    lbNo = False
                     ldDlNemxDyEffectiveFast = CDate(NDay(LunaPienaPrecedente()))
-                ElseIf CDate(NDay(LunaNuovaPrecedente())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaNuovaPrecedente())) >= Now.Date Then
+                End If
+                If CDate(NDay(LunaNuovaPrecedente())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaNuovaPrecedente())) >= Now.Date Then
+                    lbSi = False
                     lbNo = True
                     ldDlNemxDyEffectiveFast = CDate(NDay(LunaNuovaPrecedente()))
                 End If
@@ -181,10 +186,8 @@ Partial Public Class frmMain
                     End If
                     strAppoggio = "Mancano " & lRemainingDays & " giorni al prossimo digiuno: " & ldDlNemxDyEffectiveFast.Date.ToString("dddd") & " " & ldDlNemxDyEffectiveFast.Date.Day & " " & ldDlNemxDyEffectiveFast.Date.ToString("MMMM") & " " & ldDlNemxDyEffectiveFast.Date.Year
                 Else
-                    ' CDate parses with the current culture, so the day/month order follows the
-                    ' system locale. With day-first dates this runs from 8 December to midnight of
-                    ' 6 January, so the rest of 6 January is excluded.
-                    If Now >= CDate("08/12/" & Now.Year) Or Now <= CDate("06/01/" & Now.Year) Then
+                    ' From 8 December to the end of 6 January.
+                    If Now >= DateSerial(Now.Year, 12, 8) Or Now < DateSerial(Now.Year, 1, 7) Then
                         ntfTrayIcon.Icon = frmChristmas.Icon
                     Else
                         ntfTrayIcon.Icon = Me.Icon
@@ -233,11 +236,14 @@ Partial Public Class frmMain
                 ' earlier volume.
                 Dim liLastVolume As Integer = frmPlayer.wmpPlayer.settings.volume
                 frmPlayer.wmpPlayer.settings.volume = 30
-                lcVoice.Speak(strAppoggio)
-                frmPlayer.wmpPlayer.settings.volume = liLastVolume
+                Try
+                    lcVoice.Speak(strAppoggio)
+                Finally
+                    frmPlayer.wmpPlayer.settings.volume = liLastVolume
+                End Try
             End If
 
-            If Now >= CDate("08/12/" & Now.Year) Or Now <= CDate("06/01/" & Now.Year) Then
+            If Now >= DateSerial(Now.Year, 12, 8) Or Now < DateSerial(Now.Year, 1, 7) Then
                 ntfTrayIcon.Icon = frmChristmas.Icon
             Else
                 ntfTrayIcon.Icon = Me.Icon
@@ -262,6 +268,9 @@ Partial Public Class frmMain
             pctFaseLunare.Visible = False
 
         Catch ex As Exception
+            ' The icon and the popup go back as at the end above.
+            ntfTrayIcon.Visible = True
+            Me.Visible = False
             ScriviFileLog("DataDigiuno(" & pbProssimoDigiuno & ", " & pbSilente & ")", Err.Number, Err.Description)
         End Try
     End Sub

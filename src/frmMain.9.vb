@@ -96,7 +96,7 @@ Partial Public Class frmMain
                     mbEkadashi = lasInformazioni(8)
                 End If
 
-                If UBound(lasInformazioni) <= 7 Then
+                If UBound(lasInformazioni) <= 8 Then
                     'L'informazione non è presente carica il valore default
                     mbPurnimaAmavasya = True
                 Else
@@ -134,7 +134,7 @@ Partial Public Class frmMain
                 Dim asTemp(2) As String
                 asTemp = Split(msColoreTesto, ".")
                 lblSaggio.ForeColor = Color.FromArgb(asTemp(0), asTemp(1), asTemp(2))
-                Me.BackColor = Color.FromArgb(asTemp(0), asTemp(1), CInt(asTemp(1)) + 10)
+                Me.BackColor = Color.FromArgb(asTemp(0), asTemp(1), (CInt(asTemp(2)) + 10) Mod 256)
                 Me.TransparencyKey = Me.BackColor
                 Me.Refresh()
             End If
@@ -184,7 +184,7 @@ Partial Public Class frmMain
 
                     Do Until EOF(1) = True
 
-                        Input(1, lsTemp)
+                        lsTemp = LineInput(1)
 
                     Loop
 

@@ -175,7 +175,7 @@ Public Class frmSfondo
                     If miIndiceSfondo < 0 Then
                         Exit Sub
                     End If
-                    If miIndiceSfondo = MBT_MAX_INDICE_SFONDO Then
+                    If miIndiceSfondo >= MBT_MAX_INDICE_SFONDO Then
                         miIndiceSfondo = 0
                     End If
                     miIndiceSfondo += 1
@@ -735,8 +735,8 @@ Public Class frmSfondo
     ''' <summary>
     ''' The first mouse move after opening only sets mbEnter on this form and on every secondary
     ''' form; the cursor is shown from the next move on. While the cursor is shown, further moves
-    ''' fall into the Else branch and do not reset mbtContaMouseHide, so the cursor hides again ten
-    ''' ticks after it appeared, even if the mouse keeps moving.
+    ''' fall into the Else branch and reset mbtContaMouseHide, so the cursor hides again ten ticks
+    ''' after the last move.
     ''' </summary>
     Private Sub MyMouseMove()
         Try
@@ -756,6 +756,7 @@ Public Class frmSfondo
                 tmrShowCursor.Enabled = True
                 mbShowCursor = True
             Else
+                mbtContaMouseHide = CByte(0)
                 For i As Integer = 0 To goSchermi.Length - 1
                     If i > 0 Then
                         goSchermi(i).mbEnter = True
@@ -799,8 +800,8 @@ Public Class frmSfondo
     End Sub
 
     ''' <summary>
-    ''' Key N plays slot N-1 of SceltaRapida.irt. Only the last Input field is kept, and it holds up
-    ''' to five "|"-separated "name§type" entries: "Radio A§1|Radio B§2" makes key 2 set name "Radio
+    ''' Key N plays slot N-1 of SceltaRapida.irt. Its line, read whole, holds up to five
+    ''' "|"-separated "name§type" entries: "Radio A§1|Radio B§2" makes key 2 set name "Radio
     ''' B" and type 2. A missing slot, a missing "§" or a type that is not a number from 0 to 255
     ''' throws and is logged. An empty name is still stored but starts nothing, and a missing file
     ''' does nothing.
@@ -819,7 +820,7 @@ Public Class frmSfondo
                 FileOpen(1, Application.StartupPath & "\SceltaRapida.irt", OpenMode.Input)
 
                 While Not EOF(1)
-                    Input(1, lsMemoria)
+                    lsMemoria = LineInput(1)
                 End While
                 FileClose(1)
 

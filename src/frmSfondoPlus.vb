@@ -28,6 +28,7 @@ Public Class frmSfondoPlus
                 tmrShowCursor.Enabled = True
                 mbShowCursor = True
             Else
+                mbtContaMouseHide = 0
                 For t As Integer = 0 To goSchermi.Length - 1
                     If t > 0 Then
                         goSchermi(t).mbEnter = True

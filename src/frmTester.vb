@@ -191,8 +191,8 @@ Public Class frmTester
             btnAvanti.Enabled = True
 
             ' Disabilita i pulsanti se preme gli estremi
-            If miIndiceAforisma = 1 Then btnIndietro.Enabled = False
-            If miIndiceAforisma = 96 Then btnAvanti.Enabled = False
+            If miIndiceAforisma <= 1 Then btnIndietro.Enabled = False
+            If miIndiceAforisma >= 96 Then btnAvanti.Enabled = False
         Catch ex As Exception
             ScriviFileLog("txtIndice_LostFocus", Err.Number, Err.Description)
         End Try

@@ -104,8 +104,7 @@ Public Class frmWebRadio
 
             ' Austria and Spagna come only from seasonal rows, so they are listed under the same
             ' condition that guards those rows in CaricaWebRadio. Keep both conditions identical.
-            ' The day/month strings are parsed with the current culture.
-            If (Now >= CDate("08/12/" & Now.Year)) Or (Now <= CDate("06/01/" & Now.Year)) Then
+            If (Now >= DateSerial(Now.Year, 12, 8)) Or (Now < DateSerial(Now.Year, 1, 7)) Then
                 cmbNazione.Items.Add("Austria")
             End If
             cmbNazione.Items.Add("Brasile")
@@ -120,7 +119,7 @@ Public Class frmWebRadio
             cmbNazione.Items.Add("Olanda")
             cmbNazione.Items.Add("Regno Unito")
             cmbNazione.Items.Add("Russia")
-            If (Now >= CDate("08/12/" & Now.Year)) Or (Now <= CDate("06/01/" & Now.Year)) Then
+            If (Now >= DateSerial(Now.Year, 12, 8)) Or (Now < DateSerial(Now.Year, 1, 7)) Then
                 cmbNazione.Items.Add("Spagna")
             End If
             cmbNazione.Items.Add("Stati Uniti")
@@ -210,7 +209,7 @@ Public Class frmWebRadio
 
             ' Seasonal rows, drawn in red. This is the same window as the extra countries in
             ' CaricaComboNazioni.
-            If (Now >= CDate("08/12/" & Now.Year)) Or (Now <= CDate("06/01/" & Now.Year)) Then
+            If (Now >= DateSerial(Now.Year, 12, 8)) Or (Now < DateSerial(Now.Year, 1, 7)) Then
                 AggiungiRiga("0 0 - Christmas NewMix Radio", "Festa/Cristiano Contemporaneo/Gospel", "Francia", CByte(Indice), AggiungiMivaDorOrgTime, True) : Indice += 1
                 AggiungiRiga("0 N - Christmas on Radio", "Festa", "Germania", CByte(Indice), AggiungiMivaDorOrgTime, True) : Indice += 1
                 AggiungiRiga("1.fm Always-Christmas", "Festa", "Svizzera", CByte(Indice), AggiungiMivaDorOrgTime, True) : Indice += 1
@@ -305,12 +304,11 @@ Public Class frmWebRadio
             WebRadioInPreferite = False
             If IO.File.Exists(Application.StartupPath & "\Preferite.irt") Then
                 Dim psRiga As String = ""
-                ' Input reads comma-delimited fields, and each pass overwrites psRiga, so only the
-                ' last field read is compared. The favourites are expected as a single
-                ' "|"-separated field.
+                ' The favourites are one line of "|"-separated entries, read whole with their
+                ' commas.
                 FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Input)
                 Do While Not EOF(1)
-                    Input(1, psRiga)
+                    psRiga = LineInput(1)
                 Loop
                 FileClose(1)
                 ' An empty file gives one empty element, which matches no station name.
@@ -364,6 +362,7 @@ Public Class frmWebRadio
             ' filters to stay visible.
             If chkPreferite.Checked Then        ' Se è selezionato il filtro "Preferite".
                 If Not Me.WebRadioInPreferite(psNomeWebRadio) Then
+                    grdWebRadio.Rows(pbtIndice).Selected = False
                     grdWebRadio.Rows(pbtIndice).Visible = False
                 Else
                     If (psGenere <> psGenere) And (psGenere <> "Tutti") Then grdWebRadio.Rows(pbtIndice).Visible = False
@@ -819,7 +818,7 @@ Public Class frmWebRadio
                 Dim psRiga As String = ""
                 FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Input)
                 Do While Not EOF(1)
-                    Input(1, psRiga)
+                    psRiga = LineInput(1)
                 Loop
                 FileClose(1)
                 Dim IndVet() As String = Split(psRiga, "|")
@@ -907,12 +906,12 @@ Public Class frmWebRadio
                 ' Output empties it.
                 FileOpen(1, Application.StartupPath & "\SceltaRapida.irt", OpenMode.Input)
                 Do While Not EOF(1)
-                    Input(1, psRiga)
+                    psRiga = LineInput(1)
                 Loop
                 FileClose(1)
-                ' The existing line must split into at least six fields, since IndVet(0) to
-                ' IndVet(5) are read below.
+                ' IndVet(0) to IndVet(5) are read below, so a shorter line gets empty fields.
                 Dim IndVet() As String = Split(psRiga, "|")
+                If UBound(IndVet) < 5 Then ReDim Preserve IndVet(5)
                 ' File number 1 can be reused here only because the reader above has already
                 ' closed it.
                 FileOpen(1, Application.StartupPath & "\SceltaRapida.irt", OpenMode.Output)
@@ -1013,7 +1012,7 @@ Public Class frmWebRadio
                 Dim psRiga As String = ""
                 FileOpen(1, Application.StartupPath & "\SceltaRapida.irt", OpenMode.Input)
                 Do While Not EOF(1)
-                    Input(1, psRiga)
+                    psRiga = LineInput(1)
                 Loop
                 FileClose(1)
                 Dim IndVet() As String = Split(psRiga, "|")

@@ -25,7 +25,7 @@ Public Class AvvioTest
     Public Sub InUnGiornoDiDigiunoLIconaCambia()
         Esegui(Sub()
                    frmMain.Show()
-                   Assert.Same(frmEkadashi1.Icon, frmMain.ntfTrayIcon.Icon)
+                   Assert.Same(frmEkadashi2.Icon, frmMain.ntfTrayIcon.Icon)
                    Assert.Equal("Oggi è ekadashi e si consiglia di digiunare", frmMain.ntfTrayIcon.Text)
                End Sub)
     End Sub
@@ -39,6 +39,24 @@ Public Class AvvioTest
                    IO.File.WriteAllText(Percorso("Impostazioni.irt"), "0")
                    frmMain.CaricaImpostazioni(True)
                    Assert.Matches("^\d\d/\d\d/\d{4} \d\d:\d\d:\d\d \| CaricaImpostazioni \| 9 \| .+\r\n$", LeggiLog())
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The settings after a record of nine fields, or after a background with much green, still
+    ''' load: here the pause kept in Setup.irt.
+    ''' </summary>
+    <Fact>
+    Public Sub LeImpostazioniSiCaricanoTutte()
+        Esegui(Sub()
+                   IO.File.WriteAllText(Percorso("Setup.irt"), "False")
+                   For Each lsImpostazioni As String In {"0|0.110.180|False|MyRadio - New Age|False|False|n||True", "0|200.250.100|False|MyRadio - New Age|False|False|n||True|True|0||255.255.255|False"}
+                       IO.File.WriteAllText(Percorso("Impostazioni.irt"), lsImpostazioni)
+                       frmMain.tmrAllarme.Enabled = True
+                       frmMain.CaricaImpostazioni(True)
+                       Assert.False(frmMain.tmrAllarme.Enabled)
+                   Next
+                   Assert.Equal("", LeggiLog())
                End Sub)
     End Sub
 

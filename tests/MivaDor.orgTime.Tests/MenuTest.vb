@@ -25,10 +25,55 @@ Public Class MenuTest
         Dim lsUscita As String = Esegui(Sub()
                                             frmMain.Show()
                                             frmMain.mnuProssimoDigiuno.PerformClick()
-                                            Assert.Same(frmMain.pctEkadashi1.Image, frmMain.pctFaseLunare.Image)
+                                            Assert.Same(frmMain.pctEkadashi2.Image, frmMain.pctFaseLunare.Image)
                                         End Sub)
         Assert.Contains("Voce: Oggi è, ecadasci, e si consiglia di digiunare", lsUscita)
     End Sub
+
+    ''' <summary>
+    ''' With only the full and new moon fasts on, Prossimo digiuno tells the nearest: on the test
+    ''' date the new moon, before the full moon.
+    ''' </summary>
+    <Fact>
+    Public Sub ProssimoDigiunoSenzaEkadashiDiceLaLunaPiùVicina()
+        Dim lsUscita As String = Esegui(Sub()
+                                            IO.File.WriteAllText(Percorso("Impostazioni.irt"), "0|0.110.180|False|MyRadio - New Age|False|False|n||False|True|0||255.255.255|False")
+                                            frmMain.Show()
+                                            frmMain.mnuProssimoDigiuno.PerformClick()
+                                            Assert.Same(frmMain.pctLunaNuova.Image, frmMain.pctFaseLunare.Image)
+                                        End Sub)
+        Assert.Contains("Voce: Mancano 4 giorni al prossimo digiuno: mercoledì 9 dicembre 2026", lsUscita)
+    End Sub
+
+    ''' <summary>
+    ''' When the notice cannot be spoken, the moon's popup goes away and the tray icon comes back.
+    ''' </summary>
+    <Fact>
+    Public Sub ProssimoDigiunoSenzaVoceRimetteLIcona()
+        Esegui(Sub()
+                   frmMain.Show()
+                   Dim loConsole As IO.TextWriter = Console.Out
+                   Console.SetOut(New VoceGuasta)
+                   Try
+                       frmMain.mnuProssimoDigiuno.PerformClick()
+                   Finally
+                       Console.SetOut(loConsole)
+                   End Try
+                   Assert.True(frmMain.ntfTrayIcon.Visible)
+                   Assert.False(frmMain.Visible)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Standard output that fails, as speech does with no audio device.
+    ''' </summary>
+    Private Class VoceGuasta
+        Inherits IO.StringWriter
+
+        Public Overrides Sub WriteLine(ByVal value As String)
+            Throw New IO.IOException("Nessun dispositivo audio")
+        End Sub
+    End Class
 
     ''' <summary>
     ''' Pausa stops the hourly announcements and Avvia starts them again; Setup.irt keeps the

@@ -75,11 +75,59 @@ Public Class WebRadioTest
                    Assert.Equal("BhAva DevatAti§1", SceltaRapida()(0))
 
                    frmWebRadio.rdbWebRadio.PerformClick()
-                   With frmWebRadio.grdWebRadio
-                       .CurrentCell = .Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = ".113FM The Lounge").Cells(0)
-                   End With
+                   SelezionaRiga(".113FM The Lounge")
                    frmWebRadio.btn2.PerformClick()
                    Assert.Equal({"BhAva DevatAti§1", ".113FM The Lounge§0"}, SceltaRapida().Take(2))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A slot stored over a line of fewer slots keeps them; a kiirtan whose name has a comma stays
+    ''' whole when the next slot is stored, and key 2 of the full-screen clock plays it.
+    ''' </summary>
+    <Fact>
+    Public Sub LaSceltaRapidaTieneLeAltreTracce()
+        Const KIIRTAN As String = "Shanti Mantra Om Lokah by Krishnabai, Tara & Omkara"
+        Esegui(Sub()
+                   frmMain.msUsername = "utentedemo"
+                   frmMain.Show()
+                   RispondiSi()
+                   IO.File.WriteAllText(Percorso("SceltaRapida.irt"), "Mantra Radio§0")
+                   frmWebRadio.Tipologia = "1"
+                   frmWebRadio.Show()
+                   SelezionaRiga(KIIRTAN)
+                   frmWebRadio.btn2.PerformClick()
+                   SelezionaRiga("Shanti Mantra by Pratyusha Ghosh")
+                   frmWebRadio.btn3.PerformClick()
+                   Assert.Equal({"Mantra Radio§0", KIIRTAN & "§1", "Shanti Mantra by Pratyusha Ghosh§1"}, SceltaRapida().Take(3))
+
+                   frmMain.mnuOrario.PerformClick()
+                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmSfondo, {New KeyEventArgs(Keys.D2)})
+                   Assert.Equal("http://www.kiirtan-media.example/streaming/mantra/Shanti Mantra Om Lokah by Krishnabai, Tara e Omkara.mp3", frmPlayer.wmpPlayer.URL)
+               End Sub)
+    End Sub
+
+    Private Shared Sub SelezionaRiga(ByVal psNome As String)
+        With frmWebRadio.grdWebRadio
+            .CurrentCell = .Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = psNome).Cells(0)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' A local file chosen in Settings while the radio plays is played at its own path, "&" and all.
+    ''' </summary>
+    <Fact>
+    Public Sub UnFileDelleImpostazioniSuonaAlSuoPercorso()
+        Esegui(Sub()
+                   frmMain.Show()
+                   frmMain.mnuPlay.PerformClick()
+                   QuandoAperto(Of frmImpostazioni)(Sub(f)
+                                                        f.txtWebRadio.Tag = 2
+                                                        f.txtWebRadio.Text = "/musica/Simon && Garfunkel.mp3"
+                                                        f.btnSalva.PerformClick()
+                                                    End Sub)
+                   frmMain.mnuImpostazioni.PerformClick()
+                   Assert.Equal("/musica/Simon & Garfunkel.mp3", frmPlayer.wmpPlayer.URL)
                End Sub)
     End Sub
 
