@@ -3,8 +3,6 @@ Imports System.Math
 Partial Public Class frmMain
     Inherits Form
 
-    Private d As Boolean
-
     Function Oggi() As Double
         ' Calcolo Giorno Giuliano Odierno
         Dim YYY, mmm, ggg, Ora, Primo As Integer, AAA, BBB As Long, JD As Double
@@ -103,7 +101,7 @@ Partial Public Class frmMain
 
     Function LunaNuovaPrecedente() As Object
         'Calcolo Novilunio Precedente
-        Dim BB, Zodiaco, H, Z, T, M, MP, F As Double
+        Dim BB, Z, H, K, T, M, MP, F As Double
         ' The date is moved back 17 days, or 30 for the quarters, before the nearest lunation is
         ' chosen. This makes the event found fall earlier than the one the current-date functions
         ' find.
@@ -111,24 +109,24 @@ Partial Public Class frmMain
         ' 12.3685 lunations per year turns the decimal year into a whole lunation count since
         ' 1900. Round takes the nearest one, so the result may fall before or after the base date
         ' by up to half a lunation.
-        Zodiaco = Round((BB - 1900) * 12.3685)
+        Z = Round((BB - 1900) * 12.3685)
         ' T is in centuries, since 1236.85 lunations make 100 years of 12.3685.
-        T = Zodiaco / 1236.85
-        M = 359.2242 + 29.10535608 * Zodiaco - 0.0000333 * (T ^ 2) - 0.00000347 * (T ^ 3)
+        T = Z / 1236.85
+        M = 359.2242 + 29.10535608 * Z - 0.0000333 * (T ^ 2) - 0.00000347 * (T ^ 3)
         ' Reducing by 360 only shrinks the angle before Sin and Cos, which are periodic, so the
         ' sum is unchanged apart from rounding. F is never reduced, and that gives the same sines.
         Do While Int(M) > 360
             M = M - 360
         Loop
-        MP = 306.0253 + 385.81691806 * Zodiaco + 0.0107306 * (T ^ 2) + 0.00001236 * (T ^ 3)
+        MP = 306.0253 + 385.81691806 * Z + 0.0107306 * (T ^ 2) + 0.00001236 * (T ^ 3)
         Do While Int(MP) > 360
             MP = MP - 360
         Loop
-        F = 21.2964 + 390.67050646 * Zodiaco - 0.0016528 * (T ^ 2) - 0.00000239 * (T ^ 3)
+        F = 21.2964 + 390.67050646 * Z - 0.0016528 * (T ^ 2) - 0.00000239 * (T ^ 3)
         ' The result is a Julian day that NDay can format. With Z = 0 and no periodic terms it is
         ' 2415020.75933. Angles are in degrees and are multiplied by PG / 180 because Sin and Cos
         ' take radians.
-        H = 2415020.75933 + 29.53058868 * Zodiaco + 0.0001178 * (T ^ 2) - 0.000000155 * (T ^ 3) + 0.00033 * Sin((166.56 + 132.87 * T - 0.009173 * Z ^ 2) * PG / 180) + (0.1734 - 0.000393 * T) * Sin(M * PG / 180) + 0.0021 * Sin(2 * M * PG / 180) - 0.4068 * Sin(MP * PG / 180) + 0.0161 * Sin(2 * MP * PG / 180) - 0.0004 * Sin(3 * MP * PG / 180) + 0.0104 * Sin(2 * F * PG / 180) - 0.0051 * Sin((M + MP) * PG / 180) - 0.0074 * Sin((M - MP) * PG / 180) + 0.0004 * Sin((2 * F + M) * PG / 180) - 0.0004 * Sin((2 * F - M) * PG / 180) - 0.0006 * Sin((2 * F + MP) * PG / 180) + 0.001 * Sin((2 * F - MP) * PG / 180) + 0.0005 * Sin((M + 2 * MP) * PG / 180)
+        H = 2415020.75933 + 29.53058868 * Z + 0.0001178 * (T ^ 2) - 0.000000155 * (T ^ 3) + 0.00033 * Sin((166.56 + 132.87 * T - 0.009173 * K ^ 2) * PG / 180) + (0.1734 - 0.000393 * T) * Sin(M * PG / 180) + 0.0021 * Sin(2 * M * PG / 180) - 0.4068 * Sin(MP * PG / 180) + 0.0161 * Sin(2 * MP * PG / 180) - 0.0004 * Sin(3 * MP * PG / 180) + 0.0104 * Sin(2 * F * PG / 180) - 0.0051 * Sin((M + MP) * PG / 180) - 0.0074 * Sin((M - MP) * PG / 180) + 0.0004 * Sin((2 * F + M) * PG / 180) - 0.0004 * Sin((2 * F - M) * PG / 180) - 0.0006 * Sin((2 * F + MP) * PG / 180) + 0.001 * Sin((2 * F - MP) * PG / 180) + 0.0005 * Sin((M + 2 * MP) * PG / 180)
         Return H
 
     End Function

@@ -16,11 +16,11 @@ Partial Public Class frmMain
     ''' changes only with Now, not with any argument.
     ''' </summary>
     Public Function PrimoQuartoSuccessivo()
-        Dim JDAtt As Double, JDNew As Double
-        Dim T As Double, Ms As Double, Mm As Double
-        Dim E As Double
+        Dim Z As Double, JDNew As Double
+        Dim T As Double, MP As Double, M As Double
+        Dim F As Double
         Dim AnnoNew As Double
-        Dim PlanetaX As Double
+        Dim K As Double
         'Primo Quarto dopo il Novilunio in Anni
         If Month(Now) = 12 And Now.Day > 1 Then
             ' The year fraction comes from the day of the year 30 days ahead, divided by 365.
@@ -29,52 +29,52 @@ Partial Public Class frmMain
         Else
             AnnoNew = Year(Now) + DatePart("y", Now.AddDays(30), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 365
         End If
-        ' JDAtt is the lunation count from 1900 (12.3685 per year) plus 0.25 for first quarter.
+        ' Z is the lunation count from 1900 (12.3685 per year) plus 0.25 for first quarter.
         ' For example, AnnoNew - 1900 = 10 gives 123.685, which rounds to 124 and becomes 124.25.
         ' Math.Round sends exact halves to the even number.
-        JDAtt = (Round((AnnoNew - 1900) * 12.3685)) + 0.25
+        Z = (Round((AnnoNew - 1900) * 12.3685)) + 0.25
         ' T is the lunation count expressed in Julian centuries, since one century holds 1236.85
         ' lunations.
-        T = JDAtt / 1236.85
-        Mm = 359.2242 + (29.10535608 * JDAtt) - (0.0000333 * (T ^ 2)) - (0.00000347 * (T ^ 3))
+        T = Z / 1236.85
+        M = 359.2242 + (29.10535608 * Z) - (0.0000333 * (T ^ 2)) - (0.00000347 * (T ^ 3))
         ' Whole turns are removed only while the integer part is above 360. Sin is periodic, so
         ' this just keeps its argument small.
-        While Int(Mm) > 360
-            Mm = Mm - 360
+        While Int(M) > 360
+            M = M - 360
         End While
-        Ms = 306.0253 + (385.81691806 * JDAtt) + (0.0107306 * (T ^ 2)) + (0.00001236 * (T ^ 3))
-        While Int(Ms) > 360
-            Ms = Ms - 360
+        MP = 306.0253 + (385.81691806 * Z) + (0.0107306 * (T ^ 2)) + (0.00001236 * (T ^ 3))
+        While Int(MP) > 360
+            MP = MP - 360
         End While
         'coefficiente da moltiplicare per l'eccentricità terrestre secondo Meus: (1 - 0.002516 * T - 0.0000074 * (T ^ 2))
-        E = 21.2964 + (390.67050646 * JDAtt) - (0.0016528 * (T ^ 2)) - (0.00000239 * (T ^ 3))
+        F = 21.2964 + (390.67050646 * Z) - (0.0016528 * (T ^ 2)) - (0.00000239 * (T ^ 3))
         ' The result is a Julian Ephemeris Day returned as Object, because the function declares
         ' no return type.
-        JDNew = 2415020.75933 + 29.53058868 * JDAtt + 0.0001178 * (T ^ 2) - _
-                                  0.000000155 * (T ^ 3) + 0.00033 * Sin((166.56 + 132.87 * T - 0.009173 * (PlanetaX ^ 2)) * PG / 180) + _
-                                  (0.1721 - 0.0004 * T) * Sin(Mm * PG / 180) + _
-                                  0.0021 * Sin(2 * Mm * PG / 180) - _
-                                  0.628 * Sin(Ms * PG / 180) + _
-                                  0.0089 * Sin(2 * Ms * PG / 180) - _
-                                  0.0004 * Sin(3 * Ms * PG / 180) + _
-                                  0.0079 * Sin(2 * E * PG / 180) - _
-                                  0.0119 * Sin((Mm + Ms) * PG / 180) - _
-                                  0.0047 * Sin((Mm - Ms) * PG / 180) + _
-                                  0.0003 * Sin((2 * E + Mm) * PG / 180) - _
-                                  0.0004 * Sin((2 * E - Mm) * PG / 180) - _
-                                  0.0006 * Sin((2 * E + Ms) * PG / 180) + _
-                                  0.0021 * Sin((2 * E - Ms) * PG / 180) + _
-                                  0.0003 * Sin((Mm + 2 * Ms) * PG / 180) + _
-                                  0.0004 * Sin((Mm - 2 * Ms) * PG / 180) - _
-                                  0.0003 * Sin((2 * Mm + Ms) * PG / 180) + 0.0028 - 0.0004 * Cos(Mm * PG / 180) + 0.0003 * Cos(Ms * PG / 180)
+        JDNew = 2415020.75933 + 29.53058868 * Z + 0.0001178 * (T ^ 2) - _
+                                  0.000000155 * (T ^ 3) + 0.00033 * Sin((166.56 + 132.87 * T - 0.009173 * (K ^ 2)) * PG / 180) + _
+                                  (0.1721 - 0.0004 * T) * Sin(M * PG / 180) + _
+                                  0.0021 * Sin(2 * M * PG / 180) - _
+                                  0.628 * Sin(MP * PG / 180) + _
+                                  0.0089 * Sin(2 * MP * PG / 180) - _
+                                  0.0004 * Sin(3 * MP * PG / 180) + _
+                                  0.0079 * Sin(2 * F * PG / 180) - _
+                                  0.0119 * Sin((M + MP) * PG / 180) - _
+                                  0.0047 * Sin((M - MP) * PG / 180) + _
+                                  0.0003 * Sin((2 * F + M) * PG / 180) - _
+                                  0.0004 * Sin((2 * F - M) * PG / 180) - _
+                                  0.0006 * Sin((2 * F + MP) * PG / 180) + _
+                                  0.0021 * Sin((2 * F - MP) * PG / 180) + _
+                                  0.0003 * Sin((M + 2 * MP) * PG / 180) + _
+                                  0.0004 * Sin((M - 2 * MP) * PG / 180) - _
+                                  0.0003 * Sin((2 * M + MP) * PG / 180) + 0.0028 - 0.0004 * Cos(M * PG / 180) + 0.0003 * Cos(MP * PG / 180)
         Return JDNew
     End Function
     Public Function LunaPienaSuccessiva()
-        Dim JDAtt As Double, JDNew As Double
-        Dim T As Double, Ms As Double, Mm As Double
-        Dim E As Double
+        Dim Z As Double, JDNew As Double
+        Dim T As Double, MP As Double, M As Double
+        Dim F As Double
         Dim AnnoNew As Double
-        Dim PlanetaX As Double
+        Dim K As Double
         'Luna Piena dopo il Novilunio in Anni
         If Month(Now) = 12 And Now.Day > 1 Then
             AnnoNew = Year(Now) + 1 + DatePart("y", Now.AddDays(30), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 365
@@ -82,42 +82,42 @@ Partial Public Class frmMain
             AnnoNew = Year(Now) + DatePart("y", Now.AddDays(30), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 365
         End If
         ' Same lunation count as above, plus 0.5 for full moon.
-        JDAtt = (Round((AnnoNew - 1900) * 12.3685)) + 0.5
-        T = JDAtt / 1236.85
-        Mm = 359.2242 + (29.10535608 * JDAtt) - (0.0000333 * (T ^ 2)) - (0.00000347 * (T ^ 3))
-        While Int(Mm) > 360
-            Mm = Mm - 360
+        Z = (Round((AnnoNew - 1900) * 12.3685)) + 0.5
+        T = Z / 1236.85
+        M = 359.2242 + (29.10535608 * Z) - (0.0000333 * (T ^ 2)) - (0.00000347 * (T ^ 3))
+        While Int(M) > 360
+            M = M - 360
         End While
-        Ms = 306.0253 + (385.81691806 * JDAtt) + (0.0107306 * (T ^ 2)) + (0.00001236 * (T ^ 3))
-        While Int(Ms) > 360
-            Ms = Ms - 360
+        MP = 306.0253 + (385.81691806 * Z) + (0.0107306 * (T ^ 2)) + (0.00001236 * (T ^ 3))
+        While Int(MP) > 360
+            MP = MP - 360
         End While
         'coefficiente da moltiplicare per l'eccentricità terrestre secondo Meus: (1 - 0.002516 * T - 0.0000074 * (T ^ 2))
-        E = 21.2964 + (390.67050646 * JDAtt) - (0.0016528 * (T ^ 2)) - (0.00000239 * (T ^ 3))
-        JDNew = 2415020.75933 + (29.53058868 * JDAtt) + (0.0001178 * (T ^ 2)) - _
+        F = 21.2964 + (390.67050646 * Z) - (0.0016528 * (T ^ 2)) - (0.00000239 * (T ^ 3))
+        JDNew = 2415020.75933 + (29.53058868 * Z) + (0.0001178 * (T ^ 2)) - _
                                   (0.000000155 * (T ^ 3)) + _
-                                  (0.00033) * Sin((166.56 + 132.87 * T - 0.009173 * (PlanetaX ^ 2)) * PG / 180) + _
-                                  (0.1734 - 0.000393 * T) * Sin(Mm * PG / 180) + _
-                                  0.0021 * Sin(2 * Mm * PG / 180) - _
-                                  0.4068 * Sin(Ms * PG / 180) + _
-                                  0.0161 * Sin(2 * Ms * PG / 180) - _
-                                  0.0004 * Sin(3 * Ms * PG / 180) + _
-                                  0.0104 * Sin(2 * E * PG / 180) - _
-                                  0.0051 * Sin((Mm + Ms) * PG / 180) - _
-                                  0.0074 * Sin((Mm - Ms) * PG / 180) + _
-                                  0.0004 * Sin((2 * E + Mm) * PG / 180) - _
-                                  0.0004 * Sin((2 * E - Mm) * PG / 180) - _
-                                  0.0006 * Sin((2 * E + Ms) * PG / 180) + _
-                                  0.001 * Sin((2 * E - Ms) * PG / 180) + _
-                                  0.0005 * Sin((Mm + 2 * Ms) * PG / 180)
+                                  (0.00033) * Sin((166.56 + 132.87 * T - 0.009173 * (K ^ 2)) * PG / 180) + _
+                                  (0.1734 - 0.000393 * T) * Sin(M * PG / 180) + _
+                                  0.0021 * Sin(2 * M * PG / 180) - _
+                                  0.4068 * Sin(MP * PG / 180) + _
+                                  0.0161 * Sin(2 * MP * PG / 180) - _
+                                  0.0004 * Sin(3 * MP * PG / 180) + _
+                                  0.0104 * Sin(2 * F * PG / 180) - _
+                                  0.0051 * Sin((M + MP) * PG / 180) - _
+                                  0.0074 * Sin((M - MP) * PG / 180) + _
+                                  0.0004 * Sin((2 * F + M) * PG / 180) - _
+                                  0.0004 * Sin((2 * F - M) * PG / 180) - _
+                                  0.0006 * Sin((2 * F + MP) * PG / 180) + _
+                                  0.001 * Sin((2 * F - MP) * PG / 180) + _
+                                  0.0005 * Sin((M + 2 * MP) * PG / 180)
         Return JDNew
     End Function
     Public Function UltimoQuartoSuccessivo()
-        Dim JDAtt As Double, JDNew As Double
-        Dim T As Double, Ms As Double, Mm As Double
-        Dim E As Double
+        Dim Z As Double, JDNew As Double
+        Dim T As Double, MP As Double, M As Double
+        Dim F As Double
         Dim AnnoNew As Double
-        Dim PlanetaX As Double
+        Dim K As Double
         'Ultimo Quarto dopo il Novilunio in Anni
         If Month(Now) = 12 And Now.Day > 1 Then
             AnnoNew = Year(Now) + 1 + DatePart("y", Now.AddDays(30), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 365
@@ -125,37 +125,37 @@ Partial Public Class frmMain
             AnnoNew = Year(Now) + DatePart("y", Now.AddDays(30), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 365
         End If
         ' Same lunation count as above, plus 0.75 for last quarter.
-        JDAtt = (Round((AnnoNew - 1900) * 12.3685)) + 0.75
-        T = JDAtt / 1236.85
-        Mm = 359.2242 + (29.10535608 * JDAtt) - (0.0000333 * (T ^ 2)) - (0.00000347 * (T ^ 3))
-        While Int(Mm) > 360
-            Mm = Mm - 360
+        Z = (Round((AnnoNew - 1900) * 12.3685)) + 0.75
+        T = Z / 1236.85
+        M = 359.2242 + (29.10535608 * Z) - (0.0000333 * (T ^ 2)) - (0.00000347 * (T ^ 3))
+        While Int(M) > 360
+            M = M - 360
         End While
-        Ms = 306.0253 + (385.81691806 * JDAtt) + (0.0107306 * (T ^ 2)) + (0.00001236 * (T ^ 3))
-        While Int(Ms) > 360
-            Ms = Ms - 360
+        MP = 306.0253 + (385.81691806 * Z) + (0.0107306 * (T ^ 2)) + (0.00001236 * (T ^ 3))
+        While Int(MP) > 360
+            MP = MP - 360
         End While
         'coefficiente da moltiplicare per l'eccentricità terrestre secondo Meus: (1 - 0.002516 * T - 0.0000074 * (T ^ 2))
-        E = 21.2964 + 390.67050646 * JDAtt - 0.0016528 * (T ^ 2) - 0.00000239 * (T ^ 3)
-        JDNew = 2415020.75933 + (29.53058868 * JDAtt) + (0.0001178 * (T ^ 2)) - _
+        F = 21.2964 + 390.67050646 * Z - 0.0016528 * (T ^ 2) - 0.00000239 * (T ^ 3)
+        JDNew = 2415020.75933 + (29.53058868 * Z) + (0.0001178 * (T ^ 2)) - _
                                   (0.000000155 * (T ^ 3)) + _
-                                  (0.00033) * Sin((166.56 + 132.87 * T - 0.009173 * (PlanetaX ^ 2)) * PG / 180) + _
-                                  (0.1721 - 0.0004 * T) * Sin(Mm * PG / 180) + _
-                                  0.0021 * Sin(2 * Mm * PG / 180) - _
-                                  0.628 * Sin(Ms * PG / 180) + _
-                                  0.0089 * Sin(2 * Ms * PG / 180) - _
-                                  0.0004 * Sin(3 * Ms * PG / 180) + _
-                                  0.0079 * Sin(2 * E * PG / 180) - _
-                                  0.0119 * Sin((Mm + Ms) * PG / 180) - _
-                                  0.0047 * Sin((Mm - Ms) * PG / 180) + _
-                                  0.0003 * Sin((2 * E + Mm) * PG / 180) - _
-                                  0.0004 * Sin((2 * E - Mm) * PG / 180) - _
-                                  0.0006 * Sin((2 * E + Ms) * PG / 180) + _
-                                  0.0021 * Sin((2 * E - Ms) * PG / 180) + _
-                                  0.0003 * Sin((Mm + 2 * Ms) * PG / 180) + _
-                                  0.0004 * Sin((Mm - 2 * Ms) * PG / 180) - _
-                                  0.0003 * Sin((2 * Mm + Ms) * PG / 180) - _
-                                  0.0028 + 0.0004 * Cos(Mm * PG / 180) - 0.0003 * Cos(Ms * PG / 180)
+                                  (0.00033) * Sin((166.56 + 132.87 * T - 0.009173 * (K ^ 2)) * PG / 180) + _
+                                  (0.1721 - 0.0004 * T) * Sin(M * PG / 180) + _
+                                  0.0021 * Sin(2 * M * PG / 180) - _
+                                  0.628 * Sin(MP * PG / 180) + _
+                                  0.0089 * Sin(2 * MP * PG / 180) - _
+                                  0.0004 * Sin(3 * MP * PG / 180) + _
+                                  0.0079 * Sin(2 * F * PG / 180) - _
+                                  0.0119 * Sin((M + MP) * PG / 180) - _
+                                  0.0047 * Sin((M - MP) * PG / 180) + _
+                                  0.0003 * Sin((2 * F + M) * PG / 180) - _
+                                  0.0004 * Sin((2 * F - M) * PG / 180) - _
+                                  0.0006 * Sin((2 * F + MP) * PG / 180) + _
+                                  0.0021 * Sin((2 * F - MP) * PG / 180) + _
+                                  0.0003 * Sin((M + 2 * MP) * PG / 180) + _
+                                  0.0004 * Sin((M - 2 * MP) * PG / 180) - _
+                                  0.0003 * Sin((2 * M + MP) * PG / 180) - _
+                                  0.0028 + 0.0004 * Cos(M * PG / 180) - 0.0003 * Cos(MP * PG / 180)
         Return JDNew
     End Function
     ''' <summary>
