@@ -4,9 +4,6 @@ Imports LegacyVB = Microsoft.VisualBasic 'Per poter usare le funzioni del VB6, c
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private f As String
-    Private i As String
-
 #Region "Aforisma"
 
     ''' <summary>
@@ -29,7 +26,7 @@ Partial Public Class frmMain
                 ' Rnd returns a value from 0 up to but not including 1, so 96 * Rnd() + 1 lies in
                 ' [1, 97) and Int truncates it to 1..96. For example, Rnd 0.5 gives 49 and Rnd
                 ' 0.999 gives 96.9, which truncates to 96. Index 0 is never picked at random.
-                piIndice = Int((96 * Rnd()) + 1)
+                piIndice = Int((MI_BOUND_ARR_AFORISMI * Rnd()) + 1)
                 ' This is only set on the random path, so a call with an explicit index leaves the
                 ' last random pick unchanged. Until the first random call it holds the Integer
                 ' default of 0.
@@ -239,7 +236,7 @@ Partial Public Class frmMain
                     lsAforisma = "Se il destino ti dovesse porgere un limone, prepàrati con questo una limonata.|Maharishi Mahesh Yogi"
                 Case 96
                     ' 96 is the highest case and also the top of the random range. Adding a saying
-                    ' means raising the 96 in the random formula too, or the new entry can only be
+                    ' means raising MI_BOUND_ARR_AFORISMI too, or the new entry can only be
                     ' reached by passing its number.
                     lsAforisma = "Se la tua strada non ha un cuore, lasciala.|Popolo dell'Amazzonia"
             End Select

@@ -116,7 +116,7 @@ Public Class frmTester
             btnAvanti.Enabled = True
 
             ' Disabilita il pulsante se l'indice raggiunge il limite
-            If miIndiceAforisma = 96 Then btnAvanti.Enabled = False
+            If miIndiceAforisma = frmMain.MI_BOUND_ARR_AFORISMI Then btnAvanti.Enabled = False
 
 
             ' Carica l'aforisma nella casella
@@ -192,7 +192,7 @@ Public Class frmTester
 
             ' Disabilita i pulsanti se preme gli estremi
             If miIndiceAforisma <= 1 Then btnIndietro.Enabled = False
-            If miIndiceAforisma >= 96 Then btnAvanti.Enabled = False
+            If miIndiceAforisma >= frmMain.MI_BOUND_ARR_AFORISMI Then btnAvanti.Enabled = False
         Catch ex As Exception
             ScriviFileLog("txtIndice_LostFocus", Err.Number, Err.Description)
         End Try
