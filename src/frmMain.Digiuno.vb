@@ -20,12 +20,12 @@ Partial Public Class frmMain
         Try
             ' The baseline below follows a new moon, so it starts as 1; a candidate that replaces
             ' the baseline sets its own.
-            Dim itbPhaseConfig As Byte = 1
+            Dim lbtEkadashi As Byte = 1
 
             Dim lRemainingDays As Byte
-            Dim lbSi As Boolean
-            Dim lbNo As Boolean
-            Dim ldDlNemxDyEffectiveFast As Date
+            Dim lbPurnima As Boolean
+            Dim lbAmavasya As Boolean
+            Dim ldProssimoDigiuno As Date
             Dim strAppoggio As String
 
             ' Clears the last run's flags and tooltip so an icon from an earlier day does not
@@ -39,36 +39,36 @@ Partial Public Class frmMain
             ntfTrayIcon.Text = msTrayIconText
 
             'ADDS 11 DAYS BECAUSE THE CONDITION IS TO FAST FROM THE 11TH AFTER THE PHASE UNTIL THE 1ST CHANDRAMAS.
-            ldDlNemxDyEffectiveFast = CDate(NDay(LunaNuovaSuccessiva())).AddDays(11)
+            ldProssimoDigiuno = CDate(NDay(LunaNuovaSuccessiva())).AddDays(11)
 
             If mbEkadashi Then
 
                 ' Keeps the earliest of six candidates (previous, current and next full or new
                 ' moon, plus 11 days) that falls strictly after today. Because "<" is strict, a
                 ' candidate equal to the current pick does not replace it.
-                If CDate(NDay(LunaPienaSuccessiva())).AddDays(11) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaPienaSuccessiva())).AddDays(11) > Now.Date Then
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaPienaSuccessiva())).AddDays(11)
-                    itbPhaseConfig = 2
+                If CDate(NDay(LunaPienaSuccessiva())).AddDays(11) < ldProssimoDigiuno And CDate(NDay(LunaPienaSuccessiva())).AddDays(11) > Now.Date Then
+                    ldProssimoDigiuno = CDate(NDay(LunaPienaSuccessiva())).AddDays(11)
+                    lbtEkadashi = 2
                 End If
-                If CDate(NDay(LunaNuovaSuccessiva())).AddDays(11) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaNuovaSuccessiva())).AddDays(11) > Now.Date Then
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaNuovaSuccessiva())).AddDays(11)
-                    itbPhaseConfig = 1
+                If CDate(NDay(LunaNuovaSuccessiva())).AddDays(11) < ldProssimoDigiuno And CDate(NDay(LunaNuovaSuccessiva())).AddDays(11) > Now.Date Then
+                    ldProssimoDigiuno = CDate(NDay(LunaNuovaSuccessiva())).AddDays(11)
+                    lbtEkadashi = 1
                 End If
-                If CDate(NDay(LunaPiena())).AddDays(11) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaPiena())).AddDays(11) > Now.Date Then
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaPiena())).AddDays(11)
-                    itbPhaseConfig = 2
+                If CDate(NDay(LunaPiena())).AddDays(11) < ldProssimoDigiuno And CDate(NDay(LunaPiena())).AddDays(11) > Now.Date Then
+                    ldProssimoDigiuno = CDate(NDay(LunaPiena())).AddDays(11)
+                    lbtEkadashi = 2
                 End If
-                If CDate(NDay(LunaNuova())).AddDays(11) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaNuova())).AddDays(11) > Now.Date Then
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaNuova())).AddDays(11)
-                    itbPhaseConfig = 1
+                If CDate(NDay(LunaNuova())).AddDays(11) < ldProssimoDigiuno And CDate(NDay(LunaNuova())).AddDays(11) > Now.Date Then
+                    ldProssimoDigiuno = CDate(NDay(LunaNuova())).AddDays(11)
+                    lbtEkadashi = 1
                 End If
-                If CDate(NDay(LunaPienaPrecedente())).AddDays(11) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaPienaPrecedente())).AddDays(11) > Now.Date Then
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaPienaPrecedente())).AddDays(11)
-                    itbPhaseConfig = 2
+                If CDate(NDay(LunaPienaPrecedente())).AddDays(11) < ldProssimoDigiuno And CDate(NDay(LunaPienaPrecedente())).AddDays(11) > Now.Date Then
+                    ldProssimoDigiuno = CDate(NDay(LunaPienaPrecedente())).AddDays(11)
+                    lbtEkadashi = 2
                 End If
-                If CDate(NDay(LunaNuovaPrecedente())).AddDays(11) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaNuovaPrecedente())).AddDays(11) > Now.Date Then
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaNuovaPrecedente())).AddDays(11)
-                    itbPhaseConfig = 1
+                If CDate(NDay(LunaNuovaPrecedente())).AddDays(11) < ldProssimoDigiuno And CDate(NDay(LunaNuovaPrecedente())).AddDays(11) > Now.Date Then
+                    ldProssimoDigiuno = CDate(NDay(LunaNuovaPrecedente())).AddDays(11)
+                    lbtEkadashi = 1
                 End If
 
             End If
@@ -77,44 +77,44 @@ Partial Public Class frmMain
 
                 ' As above, each phase that beats the current pick and is not before today takes
                 ' its place, so the earliest one is kept. Here ">=" lets today count.
-                If CDate(NDay(LunaPiena())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaPiena())) >= Now.Date Then
-                    lbSi = True
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaPiena()))
+                If CDate(NDay(LunaPiena())) < ldProssimoDigiuno And CDate(NDay(LunaPiena())) >= Now.Date Then
+                    lbPurnima = True
+                    ldProssimoDigiuno = CDate(NDay(LunaPiena()))
                 End If
-                If CDate(NDay(LunaNuova())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaNuova())) >= Now.Date Then
-                    lbSi = False
-                    lbNo = True
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaNuova()))
+                If CDate(NDay(LunaNuova())) < ldProssimoDigiuno And CDate(NDay(LunaNuova())) >= Now.Date Then
+                    lbPurnima = False
+                    lbAmavasya = True
+                    ldProssimoDigiuno = CDate(NDay(LunaNuova()))
                 End If
-                If CDate(NDay(LunaPienaPrecedente())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaPienaPrecedente())) >= Now.Date Then
-                    lbSi = True
-                    lbNo = False
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaPienaPrecedente()))
+                If CDate(NDay(LunaPienaPrecedente())) < ldProssimoDigiuno And CDate(NDay(LunaPienaPrecedente())) >= Now.Date Then
+                    lbPurnima = True
+                    lbAmavasya = False
+                    ldProssimoDigiuno = CDate(NDay(LunaPienaPrecedente()))
                 End If
-                If CDate(NDay(LunaNuovaPrecedente())) < ldDlNemxDyEffectiveFast And CDate(NDay(LunaNuovaPrecedente())) >= Now.Date Then
-                    lbSi = False
-                    lbNo = True
-                    ldDlNemxDyEffectiveFast = CDate(NDay(LunaNuovaPrecedente()))
+                If CDate(NDay(LunaNuovaPrecedente())) < ldProssimoDigiuno And CDate(NDay(LunaNuovaPrecedente())) >= Now.Date Then
+                    lbPurnima = False
+                    lbAmavasya = True
+                    ldProssimoDigiuno = CDate(NDay(LunaNuovaPrecedente()))
                 End If
 
             End If
 
             If mbEkadashi Then
-                If itbPhaseConfig = 1 Then
+                If lbtEkadashi = 1 Then
                     mnuProssimoDigiuno.Image = pct16x16Ekadashi1.Image
                 End If
-                If itbPhaseConfig = 2 Then
+                If lbtEkadashi = 2 Then
                     mnuProssimoDigiuno.Image = pct16x16Ekadashi2.Image
                 End If
             End If
 
             If mbPurnimaAmavasya Then
                 ' Runs after the Ekadashi images, so a chosen full or new moon overrides them.
-                If lbSi Then
+                If lbPurnima Then
 
                     mnuProssimoDigiuno.Image = pct16x16Purnima.Image
                 End If
-                If lbNo Then
+                If lbAmavasya Then
 
                     mnuProssimoDigiuno.Image = pct16x16Amavasya.Image
                 End If
@@ -127,22 +127,22 @@ Partial Public Class frmMain
 
             ' Byte only holds 0 to 255. A negative or larger difference raises an overflow, which
             ' ends in the Catch.
-            lRemainingDays = DateDiff(DateInterval.Day, Now.Date, ldDlNemxDyEffectiveFast.Date)
+            lRemainingDays = DateDiff(DateInterval.Day, Now.Date, ldProssimoDigiuno.Date)
             If lRemainingDays = 0 Then
                 ' Midnight is stored as 24, so the stored hour here is always 1 to 24.
                 mbtMemShowHour = Now.Hour
                 If mbtMemShowHour = 0 Then mbtMemShowHour = 24
-                If lbSi Then
+                If lbPurnima Then
                     mbCambiaIcoPurnima = True
                     strAppoggio = "Oggi è, pùrnima, e si consiglia di digiunare"
                     pctFaseLunare.Image = pctLunaPiena.Image
-                ElseIf lbNo Then
+                ElseIf lbAmavasya Then
                     mbCambiaIcoAmavasya = True
                     strAppoggio = "Oggi è, amávàsia, e si consiglia di digiunare"
                     pctFaseLunare.Image = pctLunaNuova.Image
                 Else
                     strAppoggio = "Oggi è, ecadasci, e si consiglia di digiunare"
-                    If itbPhaseConfig = 1 Then
+                    If lbtEkadashi = 1 Then
                         mbCambiaIcoEkadashi1 = True
                         pctFaseLunare.Image = pctEkadashi1.Image
                     Else
@@ -155,15 +155,15 @@ Partial Public Class frmMain
                 mbCambiaIcoDomaniLuna = True
                 mbtMemShowHour = Now.Hour
                 If mbtMemShowHour = 0 Then mbtMemShowHour = 24
-                If lbSi Then
+                If lbPurnima Then
                     strAppoggio = "Domani è, pùrnima, e si consiglia di digiunare"
                     pctFaseLunare.Image = pctLunaPiena.Image
-                ElseIf lbNo Then
+                ElseIf lbAmavasya Then
                     strAppoggio = "Domani è, amávàsia, e si consiglia di digiunare"
                     pctFaseLunare.Image = pctLunaNuova.Image
                 Else
                     strAppoggio = "Domani è, ecadasci, e si consiglia di digiunare"
-                    If itbPhaseConfig = 1 Then
+                    If lbtEkadashi = 1 Then
                         pctFaseLunare.Image = pctEkadashi1.Image
                     Else
                         pctFaseLunare.Image = pctEkadashi2.Image
@@ -173,18 +173,18 @@ Partial Public Class frmMain
                 ' More than one day away and not asked for the next fast: only the tray icon is
                 ' refreshed, with no speech and no popup.
                 If pbProssimoDigiuno Then
-                    If lbSi Then
+                    If lbPurnima Then
                         pctFaseLunare.Image = pctLunaPiena.Image
-                    ElseIf lbNo Then
+                    ElseIf lbAmavasya Then
                         pctFaseLunare.Image = pctLunaNuova.Image
                     Else
-                        If itbPhaseConfig = 1 Then
+                        If lbtEkadashi = 1 Then
                             pctFaseLunare.Image = pctEkadashi1.Image
                         Else
                             pctFaseLunare.Image = pctEkadashi2.Image
                         End If
                     End If
-                    strAppoggio = "Mancano " & lRemainingDays & " giorni al prossimo digiuno: " & ldDlNemxDyEffectiveFast.Date.ToString("dddd") & " " & ldDlNemxDyEffectiveFast.Date.Day & " " & ldDlNemxDyEffectiveFast.Date.ToString("MMMM") & " " & ldDlNemxDyEffectiveFast.Date.Year
+                    strAppoggio = "Mancano " & lRemainingDays & " giorni al prossimo digiuno: " & ldProssimoDigiuno.Date.ToString("dddd") & " " & ldProssimoDigiuno.Date.Day & " " & ldProssimoDigiuno.Date.ToString("MMMM") & " " & ldProssimoDigiuno.Date.Year
                 Else
                     ' From 8 December to the end of 6 January.
                     If Now >= DateSerial(Now.Year, 12, 8) Or Now < DateSerial(Now.Year, 1, 7) Then
