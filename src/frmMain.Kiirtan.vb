@@ -5,32 +5,32 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Function CaricaKiirtan(psKiirtan As String) As String
-        Dim n As String = ""
-        ' On any error the value of n at that moment is returned. In the playlist case n is set
+        Dim Url As String = ""
+        ' On any error the value of Url at that moment is returned. In the playlist case Url is set
         ' only after the playlist file is written, so a failure there returns "".
         Try
             ' Keys must match the display names exactly. A name with no case here falls through to
             ' the live radio stream list.
             Select Case psKiirtan
                 'aum
-                Case "Om Shanti by Edo and Jo" : n = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti by Edo and Jo.mp3"
-                Case "Om Shanti Om by Henry Marshall and the Playshop Family" : n = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Om by Henry Marshall and the Playshop Family.mp3"
-                Case "Om Shanti Om Kiirtan by Lieve Claeys" : n = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Om Kiirtan by Lieve Claeys.mp3"
-                Case "Om Shanti Om by Manohara" : n = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Om by Manohara.mp3"
-                Case "Om Shanti by KURMA" : n = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti by KURMA.mp3"
-                Case "Om Shanti Mantra by Chitra Sukhu" : n = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Mantra by Chitra Sukhu.mp3"
-                Case "Om Shanti Om by Miten" : n = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Om by Miten.mp3"
+                Case "Om Shanti by Edo and Jo" : Url = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti by Edo and Jo.mp3"
+                Case "Om Shanti Om by Henry Marshall and the Playshop Family" : Url = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Om by Henry Marshall and the Playshop Family.mp3"
+                Case "Om Shanti Om Kiirtan by Lieve Claeys" : Url = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Om Kiirtan by Lieve Claeys.mp3"
+                Case "Om Shanti Om by Manohara" : Url = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Om by Manohara.mp3"
+                Case "Om Shanti by KURMA" : Url = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti by KURMA.mp3"
+                Case "Om Shanti Mantra by Chitra Sukhu" : Url = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Mantra by Chitra Sukhu.mp3"
+                Case "Om Shanti Om by Miten" : Url = "http://www.kiirtan-media.example/streaming/shanti_kiirtan/Om Shanti Om by Miten.mp3"
                 'sukino
-                Case "Lokah Samastah Sukhino Bhavantu by David Lurey" : n = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by David Lurey.mp3"
-                Case "Lokah Samastah Sukhino Bhavantu by Gaia Meditation" : n = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Gaia Meditation.mp3"
-                Case "Lokah Samastah Sukhino Bhavantu by Mahadev OK" : n = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Mahadev OK.mp3"
-                Case "Lokah Samastah Sukhino Bhavantu by Marco Schultz" : n = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Marco Schultz.mp3"
-                Case "Lokah Samastah Sukhino Bhavantu by Renee Sunbird" : n = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Renee Sunbird.mp3"
-                Case "Lokah Samastah Sukhino Bhavantu by Sundaram" : n = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Sundaram.mp3"
+                Case "Lokah Samastah Sukhino Bhavantu by David Lurey" : Url = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by David Lurey.mp3"
+                Case "Lokah Samastah Sukhino Bhavantu by Gaia Meditation" : Url = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Gaia Meditation.mp3"
+                Case "Lokah Samastah Sukhino Bhavantu by Mahadev OK" : Url = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Mahadev OK.mp3"
+                Case "Lokah Samastah Sukhino Bhavantu by Marco Schultz" : Url = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Marco Schultz.mp3"
+                Case "Lokah Samastah Sukhino Bhavantu by Renee Sunbird" : Url = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Renee Sunbird.mp3"
+                Case "Lokah Samastah Sukhino Bhavantu by Sundaram" : Url = "http://www.kiirtan-media.example/streaming/bhavantu_kiirtan/Lokah Samastah Sukhino Bhavantu by Sundaram.mp3"
                 'shanti mantra
-                Case "Shanti Mantra Om Lokah by Krishnabai, Tara & Omkara" : n = "http://www.kiirtan-media.example/streaming/mantra/Shanti Mantra Om Lokah by Krishnabai, Tara e Omkara.mp3"
-                Case "Shanti Mantra by Pratyusha Ghosh" : n = "http://www.kiirtan-media.example/streaming/mantra/Shanti Mantra by Pratyusha Ghosh.mp3"
-                Case "Shanti Mantra by Sankhadeep Chaudhury" : n = "http://www.kiirtan-media.example/streaming/mantra/Shanti Mantra by Sankhadeep Chaudhury.mp3"
+                Case "Shanti Mantra Om Lokah by Krishnabai, Tara & Omkara" : Url = "http://www.kiirtan-media.example/streaming/mantra/Shanti Mantra Om Lokah by Krishnabai, Tara e Omkara.mp3"
+                Case "Shanti Mantra by Pratyusha Ghosh" : Url = "http://www.kiirtan-media.example/streaming/mantra/Shanti Mantra by Pratyusha Ghosh.mp3"
+                Case "Shanti Mantra by Sankhadeep Chaudhury" : Url = "http://www.kiirtan-media.example/streaming/mantra/Shanti Mantra by Sankhadeep Chaudhury.mp3"
                 'bava devatati
                 Case "BhAva DevatAti"
                     'fa switch setup fuori dal for
@@ -327,15 +327,15 @@ NuovoAum20:
                         FileClose(2)
                     End If
                     ' In both branches the caller gets the local playlist path, not a stream URL.
-                    n = Application.StartupPath & "\bhava_devatati.wpl"
+                    Url = Application.StartupPath & "\bhava_devatati.wpl"
                     ' The menu item is disabled only when a playlist is built, never for a single
                     ' chant.
                     mnuRipetiUltimoAforsima.Enabled = False
-                Case Else : n = "http://radio-live.example:8000/listen.lst"
+                Case Else : Url = "http://radio-live.example:8000/listen.lst"
             End Select
-            Return n
+            Return Url
         Catch ex As Exception
-            Return n
+            Return Url
         End Try
     End Function
 End Class

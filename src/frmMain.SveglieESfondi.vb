@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private istrTimeAttuale As String
+    Private msUltimaSveglia As String
 
     Private Sub mnuTimer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuTimer.Click
 
@@ -88,7 +88,6 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub tmrSveglia_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrSveglia.Tick
 
-        Dim x As Integer
         Dim Chiavi() As String
         Dim Riga As String
         Dim schermo As Screen
@@ -104,7 +103,6 @@ Partial Public Class frmMain
                 ' Each row is read whole, commas in the description included. Number 3 stays open
                 ' while an alarm shows, so what the alarm starts (the web radio) can open number 1.
                 FileOpen(3, Application.StartupPath & "\" & "Sveglia.irt", OpenMode.Input)
-                x = 0
                 While Not EOF(3)
 
                     Riga = LineInput(3)
@@ -124,7 +122,7 @@ Partial Public Class frmMain
 
                             ' The key made from all 13 fields stops the same row firing again on later
                             ' ticks within the same minute.
-                            If istrTimeAttuale <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
+                            If msUltimaSveglia <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
 
                                 If CBool(Chiavi(12)) Then
 
@@ -134,7 +132,7 @@ Partial Public Class frmMain
 
                                 ' Stored before the dialog opens, so the ticks after it closes still
                                 ' see this row as already fired.
-                                Me.istrTimeAttuale = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
+                                Me.msUltimaSveglia = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
 
                                 ' ShowDialog keeps pumping messages. A running timer would re-enter
                                 ' this handler while the alarm is open.
@@ -199,14 +197,14 @@ Partial Public Class frmMain
                         ' True.
                         If ((Now.DayOfWeek = DayOfWeek.Monday And CBool(Chiavi(4))) Or (Now.DayOfWeek = DayOfWeek.Tuesday And CBool(Chiavi(5))) Or (Now.DayOfWeek = DayOfWeek.Wednesday And CBool(Chiavi(6))) Or (Now.DayOfWeek = DayOfWeek.Thursday And CBool(Chiavi(7))) Or (Now.DayOfWeek = DayOfWeek.Friday And CBool(Chiavi(8))) Or (Now.DayOfWeek = DayOfWeek.Saturday And CBool(Chiavi(9))) Or (Now.DayOfWeek = DayOfWeek.Sunday And CBool(Chiavi(10)))) Then
 
-                            If istrTimeAttuale <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
+                            If msUltimaSveglia <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
                                 If CBool(Chiavi(12)) Then
 
                                     mnuPlayWebRadio_Click(sender, e)
 
                                 End If
 
-                                Me.istrTimeAttuale = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
+                                Me.msUltimaSveglia = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
                                 tmrSveglia.Enabled = False
                                 frmAlarm.Descrizione = Chiavi(3)
                                 frmAlarm.Sveglia = CBool(Chiavi(11))
@@ -250,7 +248,6 @@ Partial Public Class frmMain
                         End If
                     End If
 
-                    x = x + 1
                 End While
 
                 FileClose(3)

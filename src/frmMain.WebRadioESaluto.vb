@@ -11,7 +11,7 @@ Partial Public Class frmMain
 
             Dim lsTemp() As String = New String(1) {}
             Dim lsNomeTemp As String = ""
-            Dim lsAbilita As Boolean = False
+            Dim lbAbilita As Boolean = False
 
             If msNomeWebRadio = "BhAva DevatAti" Then
                 If IO.File.Exists(Application.StartupPath & "\" & "bhava_devatati.irt") Then
@@ -30,13 +30,13 @@ Partial Public Class frmMain
 
                     ' The first "|" field must parse as a Boolean. Anything else throws, the error
                     ' is logged, and playback does not start.
-                    lsAbilita = CBool(lsTemp(0))
+                    lbAbilita = CBool(lsTemp(0))
                 End If
             End If
 
             ' Local files need no network. The "BhAva DevatAti" entry may also play offline when
             ' its file enables it.
-            If My.Computer.Network.IsAvailable Or mbtTipologia = 2 Or (msNomeWebRadio = "BhAva DevatAti" And lsAbilita = True) Then
+            If My.Computer.Network.IsAvailable Or mbtTipologia = 2 Or (msNomeWebRadio = "BhAva DevatAti" And lbAbilita = True) Then
                 'Caricamento brano letto dalla Web radio
                 If mbtTipologia = 0 Then
                     frmPlayer.wmpPlayer.URL = CaricaWebRadio(msNomeWebRadio)
