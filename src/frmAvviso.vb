@@ -21,7 +21,7 @@ Public Class frmAvviso
         Try
 
             Dim vsCarica As String
-            Dim psFinestra() As String = New String(3) {}
+            Dim lsCampi() As String
 
 
             If pbNascondiCheck = True Then
@@ -39,12 +39,12 @@ Public Class frmAvviso
             If Len(Trim(lnkTitolo.Text)) > 0 And Len(vsCarica) > 0 Then
                 ' The payload must be title|description|link|id. With fewer than four fields, or a
                 ' non-numeric id, an exception is thrown and logged, and the form is not shown.
-                psFinestra = Split(vsCarica, "|")
+                lsCampi = Split(vsCarica, "|")
 
-                lnkTitolo.Text = psFinestra(0)
-                lnkDescrizione.Text = psFinestra(1)
-                msLink = psFinestra(2)
-                miIDAvviso = CInt(psFinestra(3))
+                lnkTitolo.Text = lsCampi(0)
+                lnkDescrizione.Text = lsCampi(1)
+                msLink = lsCampi(2)
+                miIDAvviso = CInt(lsCampi(3))
 
                 ' When pbNascondiCheck is True, the saved ID is ignored, so the notice shows even
                 ' if it was dismissed before.
@@ -107,7 +107,6 @@ Public Class frmAvviso
     End Function
     Private Function CaricaAvviso(Optional ByVal pbUltimoAvviso As Boolean = False) As String
         Dim vsCodiceHTML As String = ""
-        Dim vsoutput As String = vsCodiceHTML
         Try
 
             If My.Computer.Network.IsAvailable Then
@@ -115,15 +114,15 @@ Public Class frmAvviso
                 vsCodiceHTML = estraiCodiceHTML("http://www.mivador.example/avviso.aspx" & IIf(pbUltimoAvviso = True, "?u=True", ""))
 
                 If Trim(vsCodiceHTML) <> "" Then
-                    Dim z As Integer = InStr(vsCodiceHTML, "###START###")
-                    If z > 0 Then
-                        Dim z1 As Integer = InStr(vsCodiceHTML, "###END###")
-                        If z1 > 0 Then
+                    Dim lnStart As Integer = InStr(vsCodiceHTML, "###START###")
+                    If lnStart > 0 Then
+                        Dim lnEnd As Integer = InStr(vsCodiceHTML, "###END###")
+                        If lnEnd > 0 Then
                             ' "###START###" is 11 characters, so the text starts 11 past its
-                            ' position and is z1 - z - 11 long. Example: START at 1 and END at 15
-                            ' give Mid(s, 12, 3), the 3 characters between the markers. If START
-                            ' or END is missing, the whole page is kept.
-                            vsCodiceHTML = Mid(vsCodiceHTML, z + 11, z1 - z - 11)
+                            ' position and is lnEnd - lnStart - 11 long. Example: START at 1 and
+                            ' END at 15 give Mid(s, 12, 3), the 3 characters between the markers.
+                            ' If START or END is missing, the whole page is kept.
+                            vsCodiceHTML = Mid(vsCodiceHTML, lnStart + 11, lnEnd - lnStart - 11)
                         End If
                     End If
                 End If
@@ -131,9 +130,7 @@ Public Class frmAvviso
                 vsCodiceHTML = ""
             End If
 
-            vsoutput = vsCodiceHTML
-
-            Return vsoutput
+            Return vsCodiceHTML
 
         Catch ex As Exception
             ScriviFileLog("CaricaAvviso(" & pbUltimoAvviso & ")", Err.Number, Err.Description)
@@ -258,11 +255,11 @@ Public Class frmAvviso
         End Try
     End Sub
 
-    Private Sub chNoShow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkNoShow.MouseMove
+    Private Sub chkNoShow_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chkNoShow.MouseMove
         Try
             pctEsci.Image = pctChiudi.Image
         Catch ex As Exception
-            ScriviFileLog("chNoShow_MouseMove", Err.Number, Err.Description)
+            ScriviFileLog("chkNoShow_MouseMove", Err.Number, Err.Description)
         End Try
     End Sub
 
@@ -274,11 +271,11 @@ Public Class frmAvviso
         End Try
     End Sub
 
-    Private Sub lnkAvviso_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTitolo.LinkClicked
+    Private Sub lnkTitolo_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTitolo.LinkClicked
         Try
             ApriLink()
         Catch ex As Exception
-            ScriviFileLog("lnkAvviso_LinkClicked", Err.Number, Err.Description)
+            ScriviFileLog("lnkTitolo_LinkClicked", Err.Number, Err.Description)
         End Try
     End Sub
 
@@ -309,7 +306,7 @@ Public Class frmAvviso
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEsci.Click
+    Private Sub btnEsci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEsci.Click
         Me.FormAperta = False
         Me.Close()
     End Sub
