@@ -1,5 +1,4 @@
 Public Class frmBhAvaDevatAti
-    Dim mbClose As Boolean
 
     Private Sub CaricaImpostazioni()
         Try
@@ -21,7 +20,7 @@ Public Class frmBhAvaDevatAti
                 arrImpostazioni = Split(sLeggiFile, "|")
 
                 chkOffLine.Checked = CBool(arrImpostazioni(0))
-                txtFile.Text = CStr(arrImpostazioni(1))
+                txtFile.Text = arrImpostazioni(1)
                 chkKiirtan.Checked = CBool(arrImpostazioni(2))
                 ' True selects the Shanti variant and False selects Bhavantu, matching
                 ' rdbShanti.Checked as saved.
@@ -56,10 +55,9 @@ Public Class frmBhAvaDevatAti
 
     Private Sub btnAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnulla.Click
         Try
-            mbClose = True
             Me.Close()
         Catch ex As Exception
-            ScriviFileLog("btnChiudi_Click", Err.Number, Err.Description)
+            ScriviFileLog("btnAnnulla_Click", Err.Number, Err.Description)
         End Try
     End Sub
 

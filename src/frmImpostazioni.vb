@@ -357,12 +357,12 @@ Public Class frmImpostazioni
         End Try
     End Sub
 
-    Private Sub btnChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnulla.Click
+    Private Sub btnAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnulla.Click
         Try
             mbClose = True
             Me.Close()
         Catch ex As Exception
-            ScriviFileLog("btnChiudi_Click", Err.Number, Err.Description)
+            ScriviFileLog("btnAnnulla_Click", Err.Number, Err.Description)
         End Try
     End Sub
 
@@ -444,7 +444,7 @@ Public Class frmImpostazioni
         End Try
     End Sub
 
-    Private Sub btnColoreTesto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSfondo.Click
+    Private Sub btnSfondo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSfondo.Click
         Try
             clrTesto.Color = btnSfondo.BackColor
             If clrTesto.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
@@ -452,7 +452,7 @@ Public Class frmImpostazioni
                 btnSalva.Enabled = True
             End If
         Catch ex As Exception
-            ScriviFileLog("btnColoreTesto_Click", Err.Number, Err.Description)
+            ScriviFileLog("btnSfondo_Click", Err.Number, Err.Description)
         End Try
     End Sub
 
@@ -524,7 +524,7 @@ Public Class frmImpostazioni
                     FileClose(1)
                     FileOpen(1, Application.StartupPath & "\Preferite.irt", OpenMode.Output, )
                     ' The new entry is appended to the line read, commas included.
-                    Print(1, strReadline & "" & Replace(txtWebRadio.Text, "&&", "&") & "§" & txtWebRadio.Tag & "|")
+                    Print(1, strReadline & Replace(txtWebRadio.Text, "&&", "&") & "§" & txtWebRadio.Tag & "|")
                     FileClose(1)
                     btnPreferite.Image = pctPreferitiRem.Image
                     mbPreferiteAdd = False

@@ -255,11 +255,11 @@ Public Class frmSveglia
 
     Private Sub grdSveglia_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdSveglia.CellEnter
         If Not mbLoad Then
-            Call grdGiocateCellEnter()
+            Call grdSvegliaCellEnter()
         End If
     End Sub
 
-    Private Sub grdGiocateCellEnter()
+    Private Sub grdSvegliaCellEnter()
         If Not mbLoad Then
             Me.Cursor = Cursors.WaitCursor
             ' Setting the controls from the row would otherwise fire their change handlers and
