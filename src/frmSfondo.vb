@@ -24,7 +24,7 @@ Public Class frmSfondo
 
 #Region "Windows Api"
     'http://msdn.microsoft.com/en-us/library/windows/desktop/ms646260(v=vs.85).aspx
-    Declare Auto Sub mouse_event Lib "user.dll" (ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, _
+    Declare Auto Sub mouse_event Lib "user32.dll" (ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, _
     ByVal cButtons As Integer, ByVal dwExtraInfo As IntPtr)
 #End Region
 
@@ -157,14 +157,13 @@ Public Class frmSfondo
                     Shell("shutdown -s", AppWinStyle.MinimizedFocus, False, -1)
                 Case Keys.I
                     Shell("shutdown -h", AppWinStyle.MinimizedFocus, False, -1)
-                ' Cycles 1 → 3 → 2 → 1. The literal 4 is MBT_MAX_INDICE_SFONDO + 1 and must change
-                ' with it. Negative modes ignore the arrows.
+                ' Cycles 1 → 3 → 2 → 1. Negative modes ignore the arrows.
                 Case Keys.Left
                     If miIndiceSfondo < 0 Then
                         Exit Sub
                     End If
                     If miIndiceSfondo <= 1 Then
-                        miIndiceSfondo = 4
+                        miIndiceSfondo = MBT_MAX_INDICE_SFONDO + 1
                     End If
                     miIndiceSfondo -= 1
                     CambiaSfondo()
@@ -406,12 +405,12 @@ Public Class frmSfondo
                 End While
                 FileClose(1)
 
-                Dim ImpregIrt() As String = Split(lsImpostazioni, "|")
-                lsColoreSfondo = ImpregIrt(1)
-                If UBound(ImpregIrt) <= 11 Then
+                Dim lasImpostazioni() As String = Split(lsImpostazioni, "|")
+                lsColoreSfondo = lasImpostazioni(1)
+                If UBound(lasImpostazioni) <= 11 Then
                     lsColoreTestoSfondo = "255.255.255"
                 Else
-                    lsColoreTestoSfondo = ImpregIrt(12)
+                    lsColoreTestoSfondo = lasImpostazioni(12)
                 End If
             Else
                 ' Used when the settings file is missing.
@@ -683,7 +682,7 @@ Public Class frmSfondo
     ''' </summary>
     Private Sub tmrShowCursor_Tick(sender As System.Object, e As System.EventArgs) Handles tmrShowCursor.Tick
         Try
-            mbtContaMouseHide += CByte(1)
+            mbtContaMouseHide += 1
             If mbtContaMouseHide = 10 Then
                 tmrShowCursor.Enabled = False
                 mbShowCursor = False
@@ -752,11 +751,11 @@ Public Class frmSfondo
                     End If
                 Next
 
-                mbtContaMouseHide = CByte(0)
+                mbtContaMouseHide = 0
                 tmrShowCursor.Enabled = True
                 mbShowCursor = True
             Else
-                mbtContaMouseHide = CByte(0)
+                mbtContaMouseHide = 0
                 For i As Integer = 0 To goSchermi.Length - 1
                     If i > 0 Then
                         goSchermi(i).mbEnter = True
