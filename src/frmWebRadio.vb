@@ -139,7 +139,7 @@ Public Class frmWebRadio
             Dim Indice As Integer = 0
             Dim AggiungiMivaDorOrgTime As Boolean = False
 
-            Dim gdt As Date
+            Dim ldUltimaModifica As Date
 
             ' The grid must be empty here: AggiungiRiga writes to row number Indice, which is the
             ' new row only if every earlier row was added by this call.
@@ -262,11 +262,11 @@ Public Class frmWebRadio
             End If
             ' If the executable is not found, the returned time lies far in the past, so no row is
             ' highlighted.
-            gdt = IO.File.GetLastWriteTime(Application.StartupPath & "\" & MS_NOME_APPLICAZIONE & ".exe")
+            ldUltimaModifica = IO.File.GetLastWriteTime(Application.StartupPath & "\" & MS_NOME_APPLICAZIONE & ".exe")
             ' The flag is raised only at this point, so only rows added after it are drawn in
             ' gold. With an executable written 10 days ago, the three rows below are gold and all
             ' earlier rows keep the default colour.
-            If gdt > DateAdd(DateInterval.Day, -30, Now) Then       ' E' stato fatto un aggiornamento del programma negli ultimi 30 giorni.
+            If ldUltimaModifica > DateAdd(DateInterval.Day, -30, Now) Then       ' E' stato fatto un aggiornamento del programma negli ultimi 30 giorni.
                 AggiungiMivaDorOrgTime = True
             End If
             ' Rows meant to be highlighted after an update must be added below the flag assignment
@@ -276,22 +276,21 @@ Public Class frmWebRadio
             AggiungiRiga("Cinemix", "Soundtrack/Classica/New Age", "Francia", CByte(Indice), AggiungiMivaDorOrgTime) : Indice += 1
 
             ' Calcolo il numero di web radio disponibili sulla base dei filtri scelti.
-            Dim pi As Integer = 0
+            Dim liRigheVisibili As Integer = 0
             ' Counts only rows that survived the filters. For example, with Genere "Classica",
             ' Nazione "Tutte" and Preferite off, the title reads " Web Radio [15] - MivaDor.org
             ' Time".
             For i As Integer = 0 To grdWebRadio.Rows.Count - 1
-                If grdWebRadio.Rows(i).Visible Then pi += 1
+                If grdWebRadio.Rows(i).Visible Then liRigheVisibili += 1
             Next
 
-            Me.Text = " Web Radio [" & pi & "] - MivaDor.org Time"
+            Me.Text = " Web Radio [" & liRigheVisibili & "] - MivaDor.org Time"
             ' Sorting comes last because AggiungiRiga addresses rows by insertion position.
             ' Sorting earlier would make Indice point at the wrong row.
             grdWebRadio.Sort(grdWebRadio.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
 
         Catch ex As Exception
-            Dim msDescrizioneErrore As String() = {"CaricaWebRadio(", psGenere, ", ", psNazione, ")"}
-            ScriviFileLog(String.Concat(msDescrizioneErrore), Err.Number, Err.Description)
+            ScriviFileLog("CaricaWebRadio(" & psGenere & ", " & psNazione & ")", Err.Number, Err.Description)
         End Try
     End Sub
 
@@ -299,7 +298,7 @@ Public Class frmWebRadio
     ''' Called once for each row while the Preferite filter is on. Returns False if the file is
     ''' missing or cannot be read.
     ''' </summary>
-    Private Function WebRadioInPreferite(ByVal psWebRadio As String) As Boolean
+    Private Function WebRadioInPreferite(ByVal psNomeWebRadio As String) As Boolean
         Try
             WebRadioInPreferite = False
             If IO.File.Exists(Application.StartupPath & "\Preferite.irt") Then
@@ -314,7 +313,7 @@ Public Class frmWebRadio
                 ' An empty file gives one empty element, which matches no station name.
                 Dim IndVet() As String = Split(psRiga, "|")
                 For i As Integer = 0 To UBound(IndVet)
-                    If Split(IndVet(i), "§")(0) = psWebRadio Then
+                    If Split(IndVet(i), "§")(0) = psNomeWebRadio Then
                         WebRadioInPreferite = True
                         Exit For
                     End If
@@ -371,8 +370,7 @@ Public Class frmWebRadio
             End If
 
         Catch ex As Exception
-            Dim msDescrizioneErrore As String() = {"AggiungiRiga(", psNomeWebRadio, ", ", psGenere, ", ", psNazione, ", ", CStr(pbtIndice), ", ", CStr(pbBackgrounColorRiga), ")"}
-            ScriviFileLog(String.Concat(msDescrizioneErrore), Err.Number, Err.Description)
+            ScriviFileLog("AggiungiRiga(" & psNomeWebRadio & ", " & psGenere & ", " & psNazione & ", " & pbtIndice & ", " & pbBackgrounColorRiga & ")", Err.Number, Err.Description)
         End Try
     End Sub
 
@@ -752,18 +750,18 @@ Public Class frmWebRadio
             AggiungiRigaKiirtan("Shanti Mantra by Pratyusha Ghosh", "Mantra", "00:00:35", CByte(Indice), AggiungiMivaDorOrgTime) : Indice += 1
             AggiungiRigaKiirtan("Shanti Mantra by Sankhadeep Chaudhury", "Mantra", "00:00:44", CByte(Indice), AggiungiMivaDorOrgTime) : Indice += 1
 
-            Dim gdt As Date = IO.File.GetLastWriteTime(Application.StartupPath & "\" & MS_NOME_APPLICAZIONE & ".exe")
-            If gdt > DateAdd(DateInterval.Day, -30, Now) Then       ' E' stato fatto un aggiornamento del programma negli ultimi 30 giorni.
+            Dim ldUltimaModifica As Date = IO.File.GetLastWriteTime(Application.StartupPath & "\" & MS_NOME_APPLICAZIONE & ".exe")
+            If ldUltimaModifica > DateAdd(DateInterval.Day, -30, Now) Then       ' E' stato fatto un aggiornamento del programma negli ultimi 30 giorni.
                 AggiungiMivaDorOrgTime = True
             End If
 
             ' Calcolo il numero di kiirtan disponibili sulla base dei filtri scelti.
-            Dim pi As Integer = 0
+            Dim liRigheVisibili As Integer = 0
             For i As Integer = 0 To grdWebRadio.Rows.Count - 1
-                If grdWebRadio.Rows(i).Visible Then pi += 1
+                If grdWebRadio.Rows(i).Visible Then liRigheVisibili += 1
             Next
 
-            Me.Text = " Kiirtan [" & pi & "] - MivaDor.org Time"
+            Me.Text = " Kiirtan [" & liRigheVisibili & "] - MivaDor.org Time"
             ' Sorting stays last so that each row index still matches its insertion order while
             ' rows are being added.
             grdWebRadio.Sort(grdWebRadio.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
@@ -802,8 +800,7 @@ Public Class frmWebRadio
             End If
 
         Catch ex As Exception
-            Dim msDescrizioneErrore As String() = {"AggiungiRiga(", psNomeWebRadio, ", ", psTipologia, ", ", psDurata, ", ", CStr(pbtIndice), ", ", CStr(pbBackgrounColorRiga), ")"}
-            ScriviFileLog(String.Concat(msDescrizioneErrore), Err.Number, Err.Description)
+            ScriviFileLog("AggiungiRiga(" & psNomeWebRadio & ", " & psTipologia & ", " & psDurata & ", " & pbtIndice & ", " & pbBackgrounColorRiga & ")", Err.Number, Err.Description)
         End Try
     End Sub
 
@@ -915,31 +912,19 @@ Public Class frmWebRadio
                 ' File number 1 can be reused here only because the reader above has already
                 ' closed it.
                 FileOpen(1, Application.StartupPath & "\SceltaRapida.irt", OpenMode.Output)
-                Dim i1 As String = ""
-                Dim i2 As String = ""
-                Dim i3 As String = ""
-                Dim i4 As String = ""
-                Dim i5 As String = ""
-                Dim i6 As String = ""
-                i1 = IndVet(0)
-                i2 = IndVet(1)
-                i3 = IndVet(2)
-                i4 = IndVet(3)
-                i5 = IndVet(4)
-                i6 = IndVet(5)
                 Select Case pbtNum
                     Case 1
-                        Print(1, Memorizzare & "|" & i2 & "|" & i3 & "|" & i4 & "|" & i5 & "|" & i6)
+                        Print(1, Memorizzare & "|" & IndVet(1) & "|" & IndVet(2) & "|" & IndVet(3) & "|" & IndVet(4) & "|" & IndVet(5))
                     Case 2
-                        Print(1, i1 & "|" & Memorizzare & "|" & i3 & "|" & i4 & "|" & i5 & "|" & i6)
+                        Print(1, IndVet(0) & "|" & Memorizzare & "|" & IndVet(2) & "|" & IndVet(3) & "|" & IndVet(4) & "|" & IndVet(5))
                     Case 3
-                        Print(1, i1 & "|" & i2 & "|" & Memorizzare & "|" & i4 & "|" & i5 & "|" & i6)
+                        Print(1, IndVet(0) & "|" & IndVet(1) & "|" & Memorizzare & "|" & IndVet(3) & "|" & IndVet(4) & "|" & IndVet(5))
                     Case 4
-                        Print(1, i1 & "|" & i2 & "|" & i3 & "|" & Memorizzare & "|" & i5 & "|" & i6)
+                        Print(1, IndVet(0) & "|" & IndVet(1) & "|" & IndVet(2) & "|" & Memorizzare & "|" & IndVet(4) & "|" & IndVet(5))
                     Case 5
-                        Print(1, i1 & "|" & i2 & "|" & i3 & "|" & i4 & "|" & Memorizzare & "|" & i6)
+                        Print(1, IndVet(0) & "|" & IndVet(1) & "|" & IndVet(2) & "|" & IndVet(3) & "|" & Memorizzare & "|" & IndVet(5))
                     Case 6
-                        Print(1, i1 & "|" & i2 & "|" & i3 & "|" & i4 & "|" & i5 & "|" & Memorizzare)
+                        Print(1, IndVet(0) & "|" & IndVet(1) & "|" & IndVet(2) & "|" & IndVet(3) & "|" & IndVet(4) & "|" & Memorizzare)
                 End Select
                 FileClose(1)
             Else
