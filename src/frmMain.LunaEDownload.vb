@@ -169,24 +169,17 @@ Partial Public Class frmMain
         Dim C As Double
         Dim omega As Double
         Dim lambda As Double
-        Dim delta As Double
         Dim D1 As Double
-        Dim D2 As Double
         Dim T As Double
         Dim R As Double
         Dim E As Double
-        Dim e1 As Double
         Dim JG As Double
         Dim ep As Double
         Dim U As Double
-        Dim V As Double
         Dim epsilon As Double
         Dim parallasse As Double
         Dim Iaggiunta As Double
-        Dim PH As Double
         Dim S As Double
-        Dim Alfa0Calc As Double
-        Dim Delta0Calc As Double
 
         L = 0
         M0 = 0
@@ -194,9 +187,7 @@ Partial Public Class frmMain
         C = 0
         omega = 0
         lambda = 0
-        delta = 0
         D1 = 0
-        D2 = 0
         ' T counts Julian centuries of 36525 days from JD 2415020. It includes the current hour,
         ' minute and second as fractions of a day.
         T = (JD(Year(Now), Month(Now), Now.Day) + Hour(Now) / 24 + Minute(Now) / 1440 + Second(Now) / 86400 - 2415020) / 36525
@@ -241,15 +232,13 @@ Partial Public Class frmMain
         epsilon = JG * (1 - parallasse - Iaggiunta)
         ''Quarta Fase
         S = 0
-        PH = 0
         ' Finds S as the arccos of cos(U - lambda) * cos(epsilon) by stepping 0.0001 degrees from
         ' zero, so S near 180 takes about 1.8 million passes and S is never more than one step
         ' past the exact angle.
         While Cos(S * PG / 180) >= Cos((U - lambda) * PG / 180) * Cos(epsilon * PG / 180)
             S = S + 0.0001
         End While
-        Alfa0Calc = 180 - S - 0.1468 * Sin(S * PG / 180) * (1 - 0.0549 * Sin(omega * PG / 180)) / (1 - 0.0167 * Sin(M0 * PG / 180))
-        Return Alfa0Calc
+        Return 180 - S - 0.1468 * Sin(S * PG / 180) * (1 - 0.0549 * Sin(omega * PG / 180)) / (1 - 0.0167 * Sin(M0 * PG / 180))
     End Function
     Public Function Frazione() As Double
         ' Turns the angle from Alfa into a percentage from 0 to 100. An angle of 0 gives 100, 90
