@@ -367,12 +367,12 @@ Partial Public Class frmMain
                     'Invia la richiesta e ottiene una risposta
                     loRes = loReq.GetResponse()
 
-                    Dim ldEx As Date
+                    Dim ldUltimaVersione As Date
 
                     For lnCont As Integer = 0 To loRes.Headers.Count - 1
 
                         If loRes.Headers.Keys(lnCont) = "Last-Modified" Then
-                            ldEx = ArpaToDate(loRes.Headers(lnCont))
+                            ldUltimaVersione = ArpaToDate(loRes.Headers(lnCont))
                             Exit For
                         End If
 
@@ -381,7 +381,7 @@ Partial Public Class frmMain
                     'Letta la data, la risposta si chiude: terrebbe occupata una connessione al server
                     loRes.Close()
 
-                    Dim ldAdesso As Date = IO.File.GetLastWriteTime(Application.StartupPath & "\MivaDor.org Time.exe")
+                    Dim ldUltimaModifica As Date = IO.File.GetLastWriteTime(Application.StartupPath & "\MivaDor.org Time.exe")
 
                     'Verifica se è presente la libreria necessaria al programma
                     If IO.File.Exists(Application.StartupPath & "\Interop.WMPLib.dll") = False Or IO.File.Exists(Application.StartupPath & "\AxInterop.WMPLib.dll") = False Or IO.File.Exists(Application.StartupPath & "\Sveglia.wav") = False Then
@@ -426,7 +426,7 @@ Partial Public Class frmMain
 
                     End If
 
-                    If ldEx > ldAdesso Then
+                    If ldUltimaVersione > ldUltimaModifica Then
                         ntfTrayIcon.Visible = False
 
                         'verifica se c'è un aggiornamento
