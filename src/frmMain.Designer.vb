@@ -9,7 +9,7 @@ Partial Class frmMain
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
         Me.ntfTrayIcon = New System.Windows.Forms.NotifyIcon(Me.components)
-        Me.mnuPlayKiirtan = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.mnuTrayIcon = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.mnuRipetiUltimoAforsima = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuPlayWebRadio = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuWebRadio1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -59,7 +59,7 @@ Partial Class frmMain
         Me.pctLunaPiena = New System.Windows.Forms.PictureBox()
         Me.pctLunaNuova = New System.Windows.Forms.PictureBox()
         Me.pctFaseLunare = New System.Windows.Forms.PictureBox()
-        Me.mnuPlayKiirtan.SuspendLayout()
+        Me.mnuTrayIcon.SuspendLayout()
         CType(Me.pct16x16Ekadashi2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pct16x16Ekadashi1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pct16x16Amavasya, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -73,15 +73,15 @@ Partial Class frmMain
         '
         'ntfTrayIcon
         '
-        Me.ntfTrayIcon.ContextMenuStrip = Me.mnuPlayKiirtan
+        Me.ntfTrayIcon.ContextMenuStrip = Me.mnuTrayIcon
         Me.ntfTrayIcon.Icon = CType(resources.GetObject("ntfTrayIcon.Icon"), System.Drawing.Icon)
         Me.ntfTrayIcon.Text = "MivaDor.org Time"
         '
-        'mnuPlayKiirtan
+        'mnuTrayIcon
         '
-        Me.mnuPlayKiirtan.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuRipetiUltimoAforsima, Me.mnuPlayWebRadio, Me.mnuStopWebRadio, Me.mnuUltimoAvviso, Me.mnuProssimoDigiuno, Me.mnuAvvia, Me.mnuFerma, Me.mnuSchermoIntero, Me.mnuLinea1, Me.mnuImpostazioni, Me.mnuInformazioni, Me.mnuLinea2, Me.mnuTester, Me.mnuLinea3, Me.mnuEsci})
-        Me.mnuPlayKiirtan.Name = "mnuImpostazioni"
-        Me.mnuPlayKiirtan.Size = New System.Drawing.Size(198, 308)
+        Me.mnuTrayIcon.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuRipetiUltimoAforsima, Me.mnuPlayWebRadio, Me.mnuStopWebRadio, Me.mnuUltimoAvviso, Me.mnuProssimoDigiuno, Me.mnuAvvia, Me.mnuFerma, Me.mnuSchermoIntero, Me.mnuLinea1, Me.mnuImpostazioni, Me.mnuInformazioni, Me.mnuLinea2, Me.mnuTester, Me.mnuLinea3, Me.mnuEsci})
+        Me.mnuTrayIcon.Name = "mnuImpostazioni"
+        Me.mnuTrayIcon.Size = New System.Drawing.Size(198, 308)
         '
         'mnuRipetiUltimoAforsima
         '
@@ -454,7 +454,7 @@ Partial Class frmMain
         Me.TopMost = True
         Me.TransparencyKey = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(110, Byte), Integer), CType(CType(170, Byte), Integer))
         Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
-        Me.mnuPlayKiirtan.ResumeLayout(False)
+        Me.mnuTrayIcon.ResumeLayout(False)
         CType(Me.pct16x16Ekadashi2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pct16x16Ekadashi1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pct16x16Amavasya, System.ComponentModel.ISupportInitialize).EndInit()
@@ -469,7 +469,7 @@ Partial Class frmMain
 
     End Sub
     Friend WithEvents ntfTrayIcon As System.Windows.Forms.NotifyIcon
-    Friend WithEvents mnuPlayKiirtan As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuTrayIcon As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents mnuImpostazioni As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAvvia As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -62,7 +62,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub mnuPlayKiirtan_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripDropDownClosedEventArgs) Handles mnuPlayKiirtan.Closed
+    Private Sub mnuPlayKiirtan_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripDropDownClosedEventArgs) Handles mnuTrayIcon.Closed
         Try
             If gbFrmSfondoOpen Then frmSfondo.tmrShowCursor.Enabled = True
         Catch ex As Exception
@@ -73,7 +73,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' tmrShowCursor is held off while the drop-down is open. Closing it turns the timer back on.
     ''' </summary>
-    Private Sub mnuPlayKiirtan_Opened(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPlayKiirtan.Opened
+    Private Sub mnuPlayKiirtan_Opened(ByVal sender As Object, ByVal e As EventArgs) Handles mnuTrayIcon.Opened
         Try
             If gbFrmSfondoOpen Then frmSfondo.tmrShowCursor.Enabled = False
         Catch ex As Exception

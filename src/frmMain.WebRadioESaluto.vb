@@ -69,7 +69,7 @@ Partial Public Class frmMain
                 ' full name when it is shorter than 64 characters.
                 ntfTrayIcon.Text = Mid(msNomeWebRadio, 1, 62) & "…"
                 pbPlayWebRadio = True
-                mnuPlayKiirtan.Close()
+                mnuTrayIcon.Close()
 
                 frmPlayer.tmrState.Enabled = True
             Else
@@ -210,7 +210,7 @@ Partial Public Class frmMain
 
             pbPlayWebRadio = False
 
-            mnuPlayKiirtan.Close()
+            mnuTrayIcon.Close()
 
         Catch ex As Exception
             ScriviFileLog("mnuStopWebRadio_Click", Err.Number, Err.Description)

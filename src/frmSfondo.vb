@@ -83,7 +83,7 @@ Public Class frmSfondo
 
             gbFrmSfondoOpen = True
 
-            Me.ContextMenuStrip = frmMain.mnuPlayKiirtan
+            Me.ContextMenuStrip = frmMain.mnuTrayIcon
         Catch ex As Exception
             ScriviFileLog("frmSfondo_HandleCreated", Err.Number, Err.Description)
         End Try
@@ -109,7 +109,7 @@ Public Class frmSfondo
 
             gbFrmSfondoOpen = False
 
-            frmMain.ntfTrayIcon.ContextMenuStrip = frmMain.mnuPlayKiirtan
+            frmMain.ntfTrayIcon.ContextMenuStrip = frmMain.mnuTrayIcon
 
         Catch ex As Exception
             ScriviFileLog("frmSfondo_HandleDestroyed", Err.Number, Err.Description)
@@ -659,8 +659,8 @@ Public Class frmSfondo
             ' ignored while it is hidden. The same rule holds on the form, the hint label and the
             ' clock label.
             If e.Button = Windows.Forms.MouseButtons.Right And Me.Cursor.Tag = "show" Then
-                Me.pctSfondo.ContextMenuStrip = frmMain.mnuPlayKiirtan
-                frmMain.mnuPlayKiirtan.Show()
+                Me.pctSfondo.ContextMenuStrip = frmMain.mnuTrayIcon
+                frmMain.mnuTrayIcon.Show()
             End If
         Catch ex As Exception
             ScriviFileLog("pctSfondo_MouseClick", Err.Number, Err.Description)
@@ -704,8 +704,8 @@ Public Class frmSfondo
     Private Sub frmSfondo_MouseClick(sender As Object, e As MouseEventArgs) Handles Me.MouseClick
         Try
             If e.Button = Windows.Forms.MouseButtons.Right And Me.Cursor.Tag = "show" Then
-                Me.ContextMenuStrip = frmMain.mnuPlayKiirtan
-                frmMain.mnuPlayKiirtan.Show()
+                Me.ContextMenuStrip = frmMain.mnuTrayIcon
+                frmMain.mnuTrayIcon.Show()
             End If
         Catch ex As Exception
             ScriviFileLog("frmSfondo_MouseClick", Err.Number, Err.Description)
@@ -715,8 +715,8 @@ Public Class frmSfondo
     Private Sub lblMessaggio_MouseClick(sender As Object, e As MouseEventArgs) Handles lblMessaggio.MouseClick
         Try
             If e.Button = Windows.Forms.MouseButtons.Right And Me.Cursor.Tag = "show" Then
-                Me.lblMessaggio.ContextMenuStrip = frmMain.mnuPlayKiirtan
-                frmMain.mnuPlayKiirtan.Show()
+                Me.lblMessaggio.ContextMenuStrip = frmMain.mnuTrayIcon
+                frmMain.mnuTrayIcon.Show()
             End If
         Catch ex As Exception
             ScriviFileLog("lblMessaggio_MouseClick", Err.Number, Err.Description)
@@ -774,8 +774,8 @@ Public Class frmSfondo
     Private Sub lblOrario_MouseClick(sender As Object, e As MouseEventArgs) Handles lblOrario.MouseClick
         Try
             If e.Button = Windows.Forms.MouseButtons.Right And Me.Cursor.Tag = "show" Then
-                Me.lblOrario.ContextMenuStrip = frmMain.mnuPlayKiirtan
-                frmMain.mnuPlayKiirtan.Show()
+                Me.lblOrario.ContextMenuStrip = frmMain.mnuTrayIcon
+                frmMain.mnuTrayIcon.Show()
             End If
         Catch ex As Exception
             ScriviFileLog("lblOrario_MouseClick", Err.Number, Err.Description)

@@ -89,8 +89,8 @@ Public Class frmSfondoPlus
         Try
             ' The menu opens only while the tag says the pointer is shown.
             If e.Button = MouseButtons.Right And Me.Cursor.Tag = "show" Then
-                Me.ContextMenuStrip = frmMain.mnuPlayKiirtan
-                frmMain.mnuPlayKiirtan.Show()
+                Me.ContextMenuStrip = frmMain.mnuTrayIcon
+                frmMain.mnuTrayIcon.Show()
             End If
         Catch ex As Exception
             Call ScriviFileLog("frmSfondoPlus_MouseClick", Err.Number, Err.Description)
@@ -109,7 +109,7 @@ Public Class frmSfondoPlus
                 End If
             Next
             gbFrmSfondoOpen = True
-            Me.ContextMenuStrip = frmMain.mnuPlayKiirtan
+            Me.ContextMenuStrip = frmMain.mnuTrayIcon
         Catch ex As Exception
             Call ScriviFileLog("frmSfondoPlus_HandleCreated", Err.Number, Err.Description)
         End Try
@@ -129,7 +129,7 @@ Public Class frmSfondoPlus
                 Next
             End If
             gbFrmSfondoOpen = False
-            frmMain.ntfTrayIcon.ContextMenuStrip = frmMain.mnuPlayKiirtan
+            frmMain.ntfTrayIcon.ContextMenuStrip = frmMain.mnuTrayIcon
 
         Catch ex As Exception
             Call ScriviFileLog("frmSfondoPlus_HandleDestroyed", Err.Number, Err.Description)

@@ -9,7 +9,7 @@ Public Class AvvioTest
         Dim lsUscita As String = Esegui(Sub()
                                             frmMain.Show()
                                             Assert.True(frmMain.ntfTrayIcon.Visible)
-                                            Assert.Same(frmMain.mnuPlayKiirtan, frmMain.ntfTrayIcon.ContextMenuStrip)
+                                            Assert.Same(frmMain.mnuTrayIcon, frmMain.ntfTrayIcon.ContextMenuStrip)
                                             Assert.Equal("MyRadio - New Age", frmMain.mnuWebRadio1.Text)
                                             Assert.True(frmMain.mnuFerma.Available)
                                             Attendi(1500)

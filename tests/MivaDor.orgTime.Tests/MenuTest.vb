@@ -145,7 +145,7 @@ Public Class MenuTest
                    frmMain.Show()
                    Dim loClic As Reflection.MethodInfo = GetType(NotifyIcon).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                    loClic.Invoke(frmMain.ntfTrayIcon, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
-                   Assert.True(frmMain.mnuPlayKiirtan.Visible)
+                   Assert.True(frmMain.mnuTrayIcon.Visible)
                End Sub)
     End Sub
 
