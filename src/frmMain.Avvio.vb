@@ -272,12 +272,16 @@ Partial Public Class frmMain
         Try
             Dim loProcess As Process
             For Each loProcess In Process.GetProcesses()
-                Select Case loProcess.ProcessName
+                ' A process that has ended since the list was taken is passed over.
+                Try
+                    Select Case loProcess.ProcessName
 
-                    Case "ZenerTest"
-                        loProcess.CloseMainWindow()
+                        Case "ZenerTest"
+                            loProcess.CloseMainWindow()
 
-                End Select
+                    End Select
+                Catch ex As InvalidOperationException
+                End Try
             Next
 
             If IO.File.Exists(Application.StartupPath & "\_MivaDor.org Time.exe") = True Then
