@@ -115,6 +115,10 @@ Partial Public Class frmMain
                     If Format(Now.Hour, "00") = Chiavi(1) And
                     Format(Now.Minute, "00") = Chiavi(2) Then
 
+                        ' msUltimaSveglia holds this minute, then the key of each row rung in it, one
+                        ' a line: a new minute starts it again.
+                        If Mid(msUltimaSveglia, 1, 16) <> Format(Now, "yyyy-MM-dd HH:mm") Then msUltimaSveglia = Format(Now, "yyyy-MM-dd HH:mm") & vbLf
+
                         ' A row with all seven weekday flags False is a one-off alarm: field 0 must
                         ' match today's date as frmSveglia writes it, the date alone in the current
                         ' culture.
@@ -122,7 +126,7 @@ Partial Public Class frmMain
 
                             ' The key made from all 13 fields stops the same row firing again on later
                             ' ticks within the same minute.
-                            If msUltimaSveglia <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
+                            If InStr(msUltimaSveglia, vbLf & Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) & vbLf) = 0 Then
 
                                 If CBool(Chiavi(12)) Then
 
@@ -132,7 +136,7 @@ Partial Public Class frmMain
 
                                 ' Stored before the dialog opens, so the ticks after it closes still
                                 ' see this row as already fired.
-                                Me.msUltimaSveglia = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
+                                Me.msUltimaSveglia &= Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) & vbLf
 
                                 ' ShowDialog keeps pumping messages. A running timer would re-enter
                                 ' this handler while the alarm is open.
@@ -197,14 +201,14 @@ Partial Public Class frmMain
                         ' True.
                         If ((Now.DayOfWeek = DayOfWeek.Monday And CBool(Chiavi(4))) Or (Now.DayOfWeek = DayOfWeek.Tuesday And CBool(Chiavi(5))) Or (Now.DayOfWeek = DayOfWeek.Wednesday And CBool(Chiavi(6))) Or (Now.DayOfWeek = DayOfWeek.Thursday And CBool(Chiavi(7))) Or (Now.DayOfWeek = DayOfWeek.Friday And CBool(Chiavi(8))) Or (Now.DayOfWeek = DayOfWeek.Saturday And CBool(Chiavi(9))) Or (Now.DayOfWeek = DayOfWeek.Sunday And CBool(Chiavi(10)))) Then
 
-                            If msUltimaSveglia <> Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) Then
+                            If InStr(msUltimaSveglia, vbLf & Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) & vbLf) = 0 Then
                                 If CBool(Chiavi(12)) Then
 
                                     mnuPlayWebRadio_Click(sender, e)
 
                                 End If
 
-                                Me.msUltimaSveglia = Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12)
+                                Me.msUltimaSveglia &= Chiavi(0) & Chiavi(1) & Chiavi(2) & Chiavi(3) & Chiavi(4) & Chiavi(5) & Chiavi(6) & Chiavi(7) & Chiavi(8) & Chiavi(9) & Chiavi(10) & Chiavi(11) & Chiavi(12) & vbLf
                                 tmrSveglia.Enabled = False
                                 frmAlarm.Descrizione = Chiavi(3)
                                 frmAlarm.Sveglia = CBool(Chiavi(11))

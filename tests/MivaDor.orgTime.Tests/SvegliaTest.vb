@@ -6,13 +6,13 @@ Public Class SvegliaTest
     ''' <summary>
     ''' Saves one alarm for the current minute through frmSveglia, as a user does.
     ''' </summary>
-    Private Shared Sub SalvaSveglia(ByVal pdData As Date, ByVal pbOggiInSettimana As Boolean, ByVal pbAltroGiorno As Boolean, Optional ByVal pbWebRadio As Boolean = False)
+    Private Shared Sub SalvaSveglia(ByVal pdData As Date, ByVal pbOggiInSettimana As Boolean, ByVal pbAltroGiorno As Boolean, Optional ByVal pbWebRadio As Boolean = False, Optional ByVal psDescrizione As String = "Meditazione")
         Dim loSveglia As New frmSveglia
         loSveglia.Show()
         loSveglia.dttSveglia.Value = pdData
         loSveglia.txtOra.Text = Format(Now.Hour, "00")
         loSveglia.txtMinuti.Text = Format(Now.Minute, "00")
-        loSveglia.txtDescrizione.Text = "Meditazione"
+        loSveglia.txtDescrizione.Text = psDescrizione
         Dim lachkGiorni() As CheckBox = {loSveglia.chkLun, loSveglia.chkMar, loSveglia.chkMer, loSveglia.chkGio, loSveglia.chkVen, loSveglia.chkSab, loSveglia.chkDom}
         Dim liOggi As Integer = (CInt(Now.DayOfWeek) + 6) Mod 7
         lachkGiorni(liOggi).Checked = pbOggiInSettimana
@@ -75,6 +75,31 @@ Public Class SvegliaTest
                    Finally
                        Threading.Thread.CurrentThread.CurrentCulture = loCultura
                    End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Two alarms for the same minute ring once each: on the tick of their minute both show, on
+    ''' the next tick neither.
+    ''' </summary>
+    <Fact>
+    Public Sub DueSveglieNelloStessoMinutoSuonanoUnaVoltaCiascuna()
+        Esegui(Sub()
+                   frmMain.Show()
+                   SalvaSveglia(Now.Date, False, False)
+                   SalvaSveglia(Now.Date, False, False, False, "Yoga")
+                   Dim lasSuonate As New List(Of String)
+                   Dim loChiudi As Action(Of frmAlarm) = Nothing
+                   loChiudi = Sub(f)
+                                  lasSuonate.Add(f.lblDescrizione.Text)
+                                  QuandoAperto(loChiudi)
+                                  f.btnOk.PerformClick()
+                              End Sub
+                   QuandoAperto(loChiudi)
+                   Scatta(frmMain.tmrSveglia)
+                   Assert.Equal({"Meditazione", "Yoga"}, lasSuonate)
+                   Scatta(frmMain.tmrSveglia)
+                   Assert.Equal({"Meditazione", "Yoga"}, lasSuonate)
                End Sub)
     End Sub
 
